@@ -1,0 +1,616 @@
+Imports System.ComponentModel
+Imports System.IO
+
+Partial Public Class RibbonMenu
+    Inherits FormBase
+
+    'vars
+
+    Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        'Load the black profile 
+        Dim colorTable As RibbonProfesionalRendererColorTableBlack = New RibbonProfesionalRendererColorTableBlack
+        ' The cast requires the ribbon to use a RibbonProfessionalRenderer. It runs outside the
+        ' Try, so a different renderer stops the load with an exception.
+        CType(ribbon.Renderer(), System.Windows.Forms.RibbonProfessionalRenderer).ColorTable = colorTable
+
+        Try
+            'Load Splash screen
+            SplashScreen.ShowDialog()
+            'mi creo le directories
+            mPathData = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "vo-CE Tools\database")
+            mPathNordeRen = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "vo-CE Tools\database\vo-CE.mdb")
+            mPathVoCEip = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "vo-CE Tools\database\vo-CEip.mdb")
+            mPathVoCEdb = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "vo-CE Tools\database\vo-CEdb.mdb")
+            mPathXML = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "vo-CE Tools\database\description.xml")
+            mPathNordeRenInstallations = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "vo-CE Tools\My vo-CE installations")
+            ' The |DataDirectory| placeholder in each setting is replaced by the documents folder.
+            ' The rest of the path comes from the setting itself.
+            mConnNordeRen = My.Settings.ConnNordeRen.Replace("|DataDirectory|", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
+            mConnVoCEip = My.Settings.ConnVoCEip.Replace("|DataDirectory|", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
+            mConnVoCEdb = My.Settings.ConnVoCEdb.Replace("|DataDirectory|", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
+            Dim lMessage As String = ""
+            Dim lFileInUse As Boolean = False
+            Dim lExceptionCopy As Boolean = False
+            Dim lExceptionDelete As Boolean = False
+            Dim lExceptionCreate As Boolean = False
+            Dim mPathStartup As String = Application.StartupPath
+            'Create the data' folder if it does not exist in User My Document
+            Try
+                If Not Directory.Exists(mPathData) Then
+                    Directory.CreateDirectory(mPathData)
+                End If
+            Catch
+                NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Vo-CE Tools can not create the directory " & vbCrLf & mPathData)
+                ExitNordeRen(sender, e)
+            End Try
+            Try
+                If Not Directory.Exists(mPathNordeRenInstallations) Then
+                    Directory.CreateDirectory(mPathNordeRenInstallations)
+                End If
+            Catch
+                NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Vo-CE Tools can not create the directory " & vbCrLf & mPathNordeRenInstallations)
+                ExitNordeRen(sender, e)
+            End Try
+            'Copy vo-ce Files
+            Try
+                ' Only missing files are copied from the install folder, so databases already in
+                ' the documents folder are never overwritten. Copy errors are swallowed here; the
+                ' checks below report every file still missing.
+                If Not File.Exists(mPathNordeRen) Then
+                    File.Copy(Path.Combine(mPathStartup, "vo-CE.mdb"), mPathNordeRen)
+                End If
+                If Not File.Exists(mPathVoCEip) Then
+                    File.Copy(Path.Combine(mPathStartup, "vo-CEip.mdb"), mPathVoCEip)
+                End If
+                If Not File.Exists(mPathVoCEdb) Then
+                    File.Copy(Path.Combine(mPathStartup, "vo-CEdb.mdb"), mPathVoCEdb)
+                End If
+                If Not File.Exists(mPathXML) Then
+                    File.Copy(Path.Combine(mPathStartup, "description.xml"), mPathXML)
+                End If
+            Catch ex As Exception
+                'stop Enter stack code to continue
+            End Try
+            'Managing Error messages
+            If Not File.Exists(mPathNordeRen) Then
+                ' Each missing path goes on its own line, so a single dialog lists all of them.
+                lMessage = lMessage & vbCrLf & mPathNordeRen
+            End If
+            If Not File.Exists(mPathVoCEip) Then
+                lMessage = lMessage & vbCrLf & mPathVoCEip
+            End If
+            If Not File.Exists(mPathVoCEdb) Then
+                lMessage = lMessage & vbCrLf & mPathVoCEdb
+            End If
+            If Not File.Exists(mPathXML) Then
+                lMessage = lMessage & vbCrLf & mPathXML
+            End If
+
+            ' An empty message means all four files are present.
+            If Not String.IsNullOrEmpty(lMessage) Then
+                NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Vo-CE Tools can not copy its system database." + vbCrLf + "Error saving the following files: " & lMessage)
+                ExitNordeRen(sender, e)
+            End If
+
+            'Disable All Button
+            EnableDisableButton(False)
+            'Initialize stuff
+            Utility.Initialize()
+            'Add Form To the Managed Array
+            mForms.Add(mFormMainSetup)
+
+            mForms.Add(mFormGrammmar)
+            mForms.Add(mFormNetwork)
+            mForms.Add(mFormLanguage)
+            mForms.Add(mFormLanguageUser)
+            mForms.Add(mFormLanguageVoip)
+            mForms.Add(mFormLanguageTrain)
+            mForms.Add(mFormRemapping)
+            mForms.Add(mFormRegex)
+            mForms.Add(mFormLicence)
+            mForms.Add(mFormBNF)
+            ' Only the eleven project forms added so far get InitCambiaStatoProgetto. The server,
+            ' log and supervisor forms are added after this loop and are left out. Moving their
+            ' Add calls above it would include them.
+            For Each forminiz As Form In mForms
+                InitCambiaStatoProgetto(forminiz, e)
+            Next
+            'Add Server Form To the Managed Array
+            mForms.Add(mFormServer)
+            mForms.Add(mFormServerRDP)
+            mForms.Add(mFormServerHTTP)
+            'Add ViewLog Form To the Managed Array
+            mForms.Add(mFormViewLog)
+            mForms.Add(mFormLogAcquire)
+            mForms.Add(mFormIPDevLogAcq)
+            mForms.Add(mFormManage)
+            mForms.Add(mFormListener)
+            mForms.Add(mFormMessenger)
+            mForms.Add(mFormStoreSoundSamples)
+            mForms.Add(mFormIPDevMes)
+            mForms.Add(mFormIPDevStoSouSam)
+
+            'Setup connection system form
+            mFormMainSetup.TopLevel = False
+            Panel1.Controls.Add(mFormMainSetup)
+            'Setup grammar system form
+            mFormGrammmar.TopLevel = False
+            Panel1.Controls.Add(mFormGrammmar)
+            'Setup network system form
+            mFormNetwork.TopLevel = False
+            Panel1.Controls.Add(mFormNetwork)
+            'Setup language system form
+            mFormLanguage.TopLevel = False
+            Panel1.Controls.Add(mFormLanguage)
+            'Setup language for user form
+            mFormLanguageUser.TopLevel = False
+            Panel1.Controls.Add(mFormLanguageUser)
+            'Setup language for voip form
+            mFormLanguageVoip.TopLevel = False
+            Panel1.Controls.Add(mFormLanguageVoip)
+            'Setup language for train form
+            mFormLanguageTrain.TopLevel = False
+            Panel1.Controls.Add(mFormLanguageTrain)
+            'Setup remapping form
+            mFormRemapping.TopLevel = False
+            Panel1.Controls.Add(mFormRemapping)
+            'Setup regex form
+            FormRegex.TopLevel = False
+            Panel1.Controls.Add(mFormRegex)
+            'Setup licence form
+            mFormLicence.TopLevel = False
+            Panel1.Controls.Add(mFormLicence)
+            'Setup bnf form
+            mFormBNF.TopLevel = False
+            Panel1.Controls.Add(mFormBNF)
+            'Setup tcp connection form
+            mFormServer.TopLevel = False
+            Panel1.Controls.Add(mFormServer)
+            'Setup RDP connection form
+            mFormServerRDP.TopLevel = False
+            Panel1.Controls.Add(mFormServerRDP)
+            'Setup HTTP connection form
+            mFormServerHTTP.TopLevel = False
+            Panel1.Controls.Add(mFormServerHTTP)
+            'Setup ViewLog form
+            mFormViewLog.TopLevel = False
+            Panel1.Controls.Add(mFormViewLog)
+            'Setup LogAcquire form
+            mFormLogAcquire.TopLevel = False
+            Panel1.Controls.Add(mFormLogAcquire)
+            'Setup iniDevices Log form
+            mFormIPDevLogAcq.TopLevel = False
+            Panel1.Controls.Add(mFormIPDevLogAcq)
+            'Setup Listener form
+            mFormListener.TopLevel = False
+            Panel1.Controls.Add(mFormListener)
+            'Setup Manage form
+            mFormManage.TopLevel = False
+            Panel1.Controls.Add(mFormManage)
+            'Setup Messenger form
+            mFormMessenger.TopLevel = False
+            Panel1.Controls.Add(mFormMessenger)
+            'Setup storesoundsamples form
+            mFormStoreSoundSamples.TopLevel = False
+            Panel1.Controls.Add(mFormStoreSoundSamples)
+            'Setup IpDevices form
+            mFormIPDevMes.TopLevel = False
+            Panel1.Controls.Add(FormIPDevMes)
+            'Setup IpDevices form
+            mFormIPDevStoSouSam.TopLevel = False
+            Panel1.Controls.Add(mFormIPDevStoSouSam)
+
+            'carrico i file recenti nel menu
+            refresh_rec()
+        Catch ex As Exception
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error loading vo-CE Tools." + vbCrLf + ex.Message)
+        End Try
+
+        ' This is a separate Try, so a failure in the command-line handling is reported apart from
+        ' the load errors above.
+        Try
+            'Verifico se ho un file da aprire in input
+            mFilePrompt = Command()
+            ' Command() returns the raw argument text, so quotes around a path with spaces are
+            ' removed. The whole remaining text is then treated as one path.
+            mFilePrompt = mFilePrompt.Replace("""", "")
+            Dim fileExtension As String
+            Dim special As Boolean
+            fileExtension = ""
+            If Not String.IsNullOrEmpty(mFilePrompt) Then
+                fileExtension = Path.GetExtension(mFilePrompt)
+                special = False
+                If mFilePrompt.Length > 8 Then
+                    ' Path.GetExtension gives ".old" for a rotated log such as "C:\a.log.old", so
+                    ' the last eight characters are checked as well. For that path (length 12),
+                    ' Substring(4, 8) is ".log.old". The Length > 8 guard keeps Substring from
+                    ' running on shorter strings.
+                    If mFilePrompt.Substring((mFilePrompt.Length()) - 8, 8).ToLower = ".log.old" Then
+                        special = True
+                    End If
+                End If
+                ' This opens .log files and rotated .log.old files. The .ini case opens a project,
+                ' and any other extension shows an error and closes the window.
+                If fileExtension.ToLower = ".log" Or special = True Then
+                    ViewLog.FileName = mFilePrompt
+                    ' The ribbon can only step one tab at a time. This walk stops on the Log tab
+                    ' or on the tab titled "Supervisor", and the backward walk below then steps
+                    ' back to the Log tab. It ends only if the Log tab lies before the Supervisor
+                    ' tab.
+                    While LogTab.Active = False And ribbon.ActiveTab.Text <> "Supervisor"
+                        ribbon.ActivateNextTab()
+                    End While
+                    While LogTab.Active = False
+                        ribbon.ActivatePreviousTab()
+                    End While
+                    ViewLog.FilePressed = False
+                    FormViewLog.OpenLogFilePress()
+                Else
+                    If fileExtension.ToLower = ".ini" Then
+                        While ManagerTab.Active = False
+                            ribbon.ActivatePreviousTab()
+                        End While
+                        UtilityRibbonMenu.FileDos = True
+                        OpenPrj(sender, e)
+                    Else
+                        NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Unable to open file " & mFilePrompt)
+                        Me.Close()
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error loading vo-CE Tools(log/ini)." + vbCrLf + ex.Message)
+        End Try
+
+    End Sub
+
+
+    'Manage Open Project Files
+    Private Sub OpenPrj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenPrjBut.Click
+        'Setto il TIPO DI OPERAZIONE
+        OpenProject.OpenType = OpenProject.TipoApertura.IniFile
+        'Nuovo Lancio del Progetto
+        If URM.OpenPrj Then
+            EnableDisableButton(True)
+            StateChange = False
+            ShowRightTab()
+        End If
+    End Sub
+
+    Private Sub CreatePrj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewPrjBut.Click
+        If URM.CreatePrj Then
+            EnableDisableButton(True)
+            StateChange = False
+            ShowRightTab()
+        End If
+    End Sub
+
+    Private Sub SavePrj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SavePrjBut.Click
+        If URM.SavePrj Then
+            'Aggiorno selettivamente i files che esigono modifiche
+            SaveBar.ShowDialog()
+            StateChange = False
+            ActiveStateChange(sender, e)
+        End If
+    End Sub
+
+    Private Sub SaveAsPrj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsPrjBut.Click
+        'Setto il TIPO DI OPERAZIONE
+        SaveProject.SaveType = SaveProject.TipoSalvataggio.IniFile
+        If URM.SaveAsPrj Then
+            SaveBar.ShowDialog()
+            StateChange = False
+            ActiveStateChange(sender, e)
+        End If
+    End Sub
+
+    Private Sub ClosePrj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClosePrjBut.Click
+        'chiudo il progetto in corso
+        If URM.ClosePrj Then
+            ShowRightTab()
+            EnableDisableButton(False)
+        End If
+    End Sub
+
+    Private Sub ExitNordeRen(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribbonOrbOptionButton1.Click
+        'Chiudo il progetto in corso
+        Try
+            ' If ClosePrj returns False, for example when the user keeps the project open, the
+            ' program keeps running. Exceptions are swallowed.
+            If PrjOpened Then
+                If URM.ClosePrj Then ChiudiProgramma()
+            Else
+                ChiudiProgramma()
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    Private Sub ExitVoCEX(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles Me.FormClosing
+        Try
+            If PrjOpened Then
+                If URM.ClosePrj Then
+                    ChiudiProgramma()
+                Else
+                    ' Cancelling here keeps the window open when closing the project does not go
+                    ' ahead.
+                    e.Cancel = True
+                End If
+            Else
+                ChiudiProgramma()
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ChiudiProgramma()
+        'Close HTTP Server
+        Try
+            ' The HTTP server is stopped before the form is disposed. The Finally block runs
+            ' Application.Exit again, so the program still exits if StopHTTP throws.
+            mFormServerHTTP.StopHTTP()
+            Dispose()
+            Application.Exit()
+        Catch ex As Exception
+            ' Do nothing
+        Finally
+            Application.Exit()
+        End Try
+    End Sub
+
+    Private Sub RecentDoc1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenRecPrj1But.Click
+        ' If a project is open, it must close first. If ClosePrj returns False, the recent project
+        ' is not opened.
+        If Not String.IsNullOrEmpty(Rec.Item(0)) Then
+            If Not PrjOpened Then
+                If URM.OpenRecPrj(Rec.Item(0)) Then
+                    StateChange = False
+                    ShowRightTab()
+                    EnableDisableButton(True)
+                End If
+            Else
+                If URM.ClosePrj Then
+                    If URM.OpenRecPrj(Rec.Item(0)) Then
+                        StateChange = False
+                        ShowRightTab()
+                        EnableDisableButton(True)
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RecentDoc2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenRecPrj2But.Click
+        If Not String.IsNullOrEmpty(Rec.Item(1)) Then
+            If Not PrjOpened Then
+                If URM.OpenRecPrj(Rec.Item(1)) Then
+                    StateChange = False
+                    ShowRightTab()
+                    EnableDisableButton(True)
+                End If
+            Else
+                If URM.ClosePrj Then
+                    If URM.OpenRecPrj(Rec.Item(1)) Then
+                        StateChange = False
+                        ShowRightTab()
+                        EnableDisableButton(True)
+                    End If
+                End If
+            End If
+            StateChange = False
+            ActiveStateChange(sender, e)
+        End If
+    End Sub
+
+    Private Sub RecentDoc3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenRecPrj3But.Click
+        If Not String.IsNullOrEmpty(Rec.Item(2)) Then
+            If Not PrjOpened Then
+                If URM.OpenRecPrj(Rec.Item(2)) Then
+                    StateChange = False
+                    ShowRightTab()
+                    EnableDisableButton(True)
+                End If
+            Else
+                If URM.ClosePrj Then
+                    If URM.OpenRecPrj(Rec.Item(2)) Then
+                        StateChange = False
+                        ShowRightTab()
+                        EnableDisableButton(True)
+                    End If
+                End If
+            End If
+            StateChange = False
+            ActiveStateChange(sender, e)
+        End If
+    End Sub
+
+    Sub refresh_rec()
+        Dim i As Integer
+        Dim item1 As New RecentElement
+        Dim item2 As New RecentElement
+        Dim item3 As New RecentElement
+        Dim name As String
+        Dim str As New ArrayList
+        Dim n1 As Integer
+        Dim n2 As Integer
+        Dim prj As String
+        Dim n3 As Integer
+
+        Try
+            dscobj = SerializazionSupport.Deserialize()
+            item1 = dscobj.recent.GetItem("Recent1")
+            item2 = dscobj.recent.GetItem("Recent2")
+            item3 = dscobj.recent.GetItem("Recent3")
+
+            itemFold.Add(item1.folder)
+            itemFold.Add(item2.folder)
+            itemFold.Add(item3.folder)
+
+            str.Add(OpenRecPrj1But)
+            str.Add(OpenRecPrj2But)
+            str.Add(OpenRecPrj3But)
+
+            ' Each existing recent file fills the first button whose text is still empty. Missing
+            ' or blank entries are skipped, so later ones move up and no gaps are left.
+            For n1 = 0 To 2
+                ' File.Exists returns False for an empty path, so the non-short-circuit And does
+                ' not throw here.
+                If Not String.IsNullOrEmpty(itemFold.Item(n1)) And File.Exists(itemFold.Item(n1)) Then
+                    For n2 = 0 To 2
+                        If String.IsNullOrEmpty(str.Item(n2).text) Then
+                            name = Path.GetFileName(itemFold.Item(n1))
+                            prj = Path.GetDirectoryName(itemFold.Item(n1))
+                            ' This keeps only the last folder name. For
+                            ' "C:\Projects\Plant\setup.ini", prj is "Plant" and name is
+                            ' "setup.ini".
+                            i = prj.LastIndexOf("\")
+                            prj = prj.Substring(i + 1, prj.Length - i - 1)
+
+                            ' With a single backslash, as in "C:\setup.ini", the full path is
+                            ' shown. Otherwise the drive is kept, as in "C:\...\Plant\setup.ini".
+                            If itemFold.Item(n1).LastIndexOf("\") = itemFold.Item(n1).IndexOf("\") Then
+                                str.Item(n2).Text = itemFold.Item(n1)
+                            Else
+                                str.Item(n2).Text = itemFold.Item(n1).Substring(0, 3) & "...\" & prj & "\" & name
+                            End If
+
+                            str.Item(n2).ToolTip = itemFold.Item(n1).ToString()
+                            str.Item(n2).ToolTipTitle = itemFold.Item(n1).ToString()
+                            ' Rec is filled in the same order as the buttons, so Rec index n
+                            ' belongs to button n+1.
+                            Rec.Add(itemFold.Item(n1))
+                            Exit For
+                        End If
+                    Next
+                End If
+            Next
+
+            ' Buttons left without a recent file are disabled. The RecentDoc handlers therefore
+            ' only run when their Rec entry exists.
+            For n3 = 0 To 2
+                If String.IsNullOrEmpty(str.Item(n3).Text) Then
+                    str.Item(n3).enabled = False
+                End If
+            Next
+        Catch ex As Exception
+            ' A failed deserialize, or a missing Recent item, ends up here and leaves the
+            ' remaining buttons unset.
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error initializing xml settings (Menu)")
+        End Try
+
+    End Sub
+
+    Sub ShowRightTab()
+        ' Every step raises ActiveTabChanged, which shows the form for each tab passed. The loop
+        ' ends only if the Manager tab can be reached by stepping backwards.
+        While ManagerTab.Active = False
+            ribbon.ActivatePreviousTab()
+        End While
+    End Sub
+
+    'permete il setting dell'active 
+    Private Sub ribbon_ActiveTabChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribbon.ActiveTabChanged
+        'Manage Forms
+        If mPrjOpened Then
+            If ManagerTab.Active Then
+                'mostro questa form
+                mFormMainSetup.Show()
+                mFormMainSetup.BringToFront()
+                If Not StateChange Then
+                    Me.Text = UtilityRibbonMenu.Title
+                Else
+                    Me.Text = UtilityRibbonMenu.Title + "*"
+                End If
+            ElseIf TrainingTab.Active Then
+                'mostro questa form
+                mFormManage.Show()
+                mFormManage.BringToFront()
+                If Not StateChange Then
+                    Me.Text = UtilityRibbonMenu.Title
+                Else
+                    Me.Text = UtilityRibbonMenu.Title + "*"
+                End If
+
+            ElseIf SupervisorTab.Active Then
+                mFormMessenger.Show()
+                mFormMessenger.BringToFront()
+                mFormIPDevMes.CheckModify()
+                mFormIPDevMes.Show()
+                mFormIPDevMes.BringToFront()
+
+                If Not StateChange Then
+                    Me.Text = UtilityRibbonMenu.Title
+                Else
+                    Me.Text = UtilityRibbonMenu.Title + "*"
+                End If
+            End If
+        Else
+            mFormServer.Visible = False
+            mFormServerRDP.Visible = False
+            mFormServerHTTP.Visible = False
+            mFormViewLog.Visible = False
+            mFormLogAcquire.Visible = False
+            mFormIPDevLogAcq.Visible = False
+            Me.Text = "vo-CE Tools"
+        End If
+        If LogTab.Active Then
+            mFormViewLog.Show()
+            mFormViewLog.BringToFront()
+            If String.IsNullOrEmpty(ViewLog.NomeLogFile) Then
+                Me.Text = "vo-CE Tools"
+            Else
+                Me.Text = "vo-CE Tools" & " - " & ViewLog.NomeLogFile
+            End If
+        End If
+        If InterfaceTab.Active Then
+            ' A protocol value of 2 shows the HTTP form and 3 shows the RDP form. Any other value
+            ' shows the plain server form.
+            If SerSettings.Protocollo = 2 Then
+                mFormServerHTTP.Show()
+                mFormServerHTTP.BringToFront()
+            Else
+                If SerSettings.Protocollo = 3 Then
+                    mFormServerRDP.Show()
+                    mFormServerRDP.BringToFront()
+                Else
+                    mFormServer.Show()
+                    mFormServer.BringToFront()
+                End If
+            End If
+            Me.Text = "vo-CE Tools"
+            ' All three server forms receive the current configuration, whichever one is shown.
+            mFormServer.setINI(Configurazione.Instance)
+            mFormServerHTTP.setINI(Configurazione.Instance)
+            mFormServerRDP.setINI(Configurazione.Instance)
+        End If
+    End Sub
+
+
+    'Alla variazione dei Tab devo riposizionare i comandi
+    Public Shared Sub ActiveStateChange(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' This method is Shared, so it reaches the window through the default instance
+        ' My.Forms.RibbonMenu. The title gets a "*" while StateChange is True.
+        If My.Forms.RibbonMenu.mPrjOpened Then
+            If My.Forms.RibbonMenu.ManagerTab.Active Or My.Forms.RibbonMenu.TrainingTab.Active Or My.Forms.RibbonMenu.SupervisorTab.Active Then
+                If Not StateChange Then
+                    My.Forms.RibbonMenu.Text = UtilityRibbonMenu.Title
+                Else
+                    My.Forms.RibbonMenu.Text = UtilityRibbonMenu.Title + "*"
+                End If
+            End If
+        Else
+            ' Without a project, only the Log tab adds the log file name to the title.
+            If My.Forms.RibbonMenu.LogTab.Active Then
+                If String.IsNullOrEmpty(ViewLog.NomeLogFile) Then
+                    My.Forms.RibbonMenu.Text = "vo-CE Tools"
+                Else
+                    My.Forms.RibbonMenu.Text = "vo-CE Tools" & " - " & ViewLog.NomeLogFile
+                End If
+            Else
+                My.Forms.RibbonMenu.Text = "vo-CE Tools"
+            End If
+        End If
+    End Sub
+
+End Class

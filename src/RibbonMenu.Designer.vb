@@ -1,0 +1,56 @@
+Partial Class RibbonMenu
+    Inherits FormBase
+
+    Private WithEvents NewPrjBut As System.Windows.Forms.RibbonOrbMenuItem
+    Private WithEvents OpenPrjBut As System.Windows.Forms.RibbonOrbMenuItem
+    Private WithEvents SavePrjBut As System.Windows.Forms.RibbonOrbMenuItem
+    Private WithEvents SaveAsPrjBut As System.Windows.Forms.RibbonOrbMenuItem
+    Private WithEvents ribbonSeparator6 As System.Windows.Forms.RibbonSeparator
+    Private WithEvents ClosePrjBut As System.Windows.Forms.RibbonOrbMenuItem
+    Private WithEvents ribbonOrbOptionButton1 As System.Windows.Forms.RibbonOrbOptionButton
+    Private WithEvents MainPanel As System.Windows.Forms.RibbonPanel
+    Private WithEvents MainBut As System.Windows.Forms.RibbonButton
+    Private WithEvents GrammarPanel As System.Windows.Forms.RibbonPanel
+    Private WithEvents NetworkPanel As System.Windows.Forms.RibbonPanel
+    Private WithEvents NetworkBut As System.Windows.Forms.RibbonButton
+    Private WithEvents LanguagePanel As System.Windows.Forms.RibbonPanel
+    Private WithEvents nordeRenBut As System.Windows.Forms.RibbonButton
+    Private WithEvents RemappingPanel As System.Windows.Forms.RibbonPanel
+    Private WithEvents RemappingBut As System.Windows.Forms.RibbonButton
+    Private WithEvents RegexPanel As System.Windows.Forms.RibbonPanel
+    Private WithEvents RegexBut As System.Windows.Forms.RibbonButton
+    Private WithEvents LicencesPanel As System.Windows.Forms.RibbonPanel
+    Private WithEvents LicencesBut As System.Windows.Forms.RibbonButton
+    Private WithEvents TrainingTab As System.Windows.Forms.RibbonTab
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents BNFPanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonButton12 As System.Windows.Forms.RibbonButton
+    Friend WithEvents GrammarBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents ServerPanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents IServerBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents RunTelnetPanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RunTelBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents DataManaPanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents MasksBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents UserBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents TrainingBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents IStartBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents IStopBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator1 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents OpenRecPrj1But As System.Windows.Forms.RibbonButton
+    Friend WithEvents OpenRecPrj2But As System.Windows.Forms.RibbonButton
+    Friend WithEvents OpenRecPrj3But As System.Windows.Forms.RibbonButton
+    Friend WithEvents BNFBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents OpenLogPanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents OpenLogBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents SimulationPanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents OnLinePanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents SimulationBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents OnLineBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents ClipboardPanel As System.Windows.Forms.RibbonPanel
+    Friend WithEvents ScrollListBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents EBCDICBut As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonItemGroup1 As System.Windows.Forms.RibbonItemGroup
+    Friend WithEvents RibbonButton29 As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator2 As System.Windows.Forms.RibbonSeparator
+End Class
