@@ -614,3 +614,35 @@ Partial Public Class RibbonMenu
     End Sub
 
 End Class
+
+Partial Public Class RibbonMenu
+
+    ''' <summary>
+    ''' Enables the buttons that need an open project, or disables them when none is open. The Log
+    ''' tab and the interface server work without a project.
+    ''' </summary>
+    Public Sub EnableDisableButton(ByVal abilita As Boolean)
+        For Each bottone As System.Windows.Forms.RibbonItem In New System.Windows.Forms.RibbonItem() {
+                SavePrjBut, SaveAsPrjBut, ClosePrjBut,
+                MainBut, GrammarBut, NetworkBut, nordeRenBut, UserBut, TrainingBut, RemappingBut, RegexBut, LicencesBut, BNFBut,
+                MasksBut, ProManaBut, TServerBut, TStartBut, TStopBut, TSettingsBut, MessengerBut, AudioSampBut}
+            bottone.Enabled = abilita
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Joins the change events of a project form's bound controls (Tag "[GROUP]|NAME") to
+    ''' cambiaStatoProgetto, so that an edit puts the "*" in the title.
+    ''' </summary>
+    Public Sub InitCambiaStatoProgetto(ByVal form As Form, ByVal e As System.EventArgs)
+        For Each c As Control In form.Controls
+            If c.Tag IsNot Nothing AndAlso c.Tag.ToString.Contains("|") AndAlso Not TypeOf c Is Label Then
+                If TypeOf c Is CheckBox Then
+                    AddHandler CType(c, CheckBox).CheckedChanged, AddressOf cambiaStatoProgetto
+                Else
+                    AddHandler c.TextChanged, AddressOf cambiaStatoProgetto
+                End If
+            End If
+        Next
+    End Sub
+End Class

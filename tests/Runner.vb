@@ -1,0 +1,32 @@
+Imports System.Threading
+Imports Xunit.Runners
+
+''' <summary>
+''' Runs this assembly's tests in its own process, with no command-line arguments (the program reads
+''' its command line at load), and ends with the line "N passed, N failed".
+''' </summary>
+Public Module Runner
+    Public Function Main(ByVal args As String()) As Integer
+        Dim passed As Integer = 0
+        Dim failed As Integer = 0
+        Dim done As New ManualResetEvent(False)
+        Using r As AssemblyRunner = AssemblyRunner.WithoutAppDomain(GetType(Runner).Assembly.Location)
+            r.OnTestPassed = Sub(info)
+                                           passed += 1
+                                           Console.WriteLine("PASS " & info.TestDisplayName)
+                                       End Sub
+            r.OnTestFailed = Sub(info)
+                                           failed += 1
+                                           Console.WriteLine("FAIL " & info.TestDisplayName & ": " & info.ExceptionMessage & vbLf & info.ExceptionStackTrace)
+                                       End Sub
+            r.OnExecutionComplete = Sub(info) done.Set()
+            r.Start(parallel:=False)
+            done.WaitOne()
+            While r.Status <> AssemblyRunnerStatus.Idle
+                Thread.Sleep(100)
+            End While
+        End Using
+        Console.WriteLine(passed & " passed, " & failed & " failed")
+        Return If(failed = 0 AndAlso passed > 0, 0, 1)
+    End Function
+End Module

@@ -1,0 +1,92 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs a test's steps on a UI thread of their own, as the program runs, and answers the modal
+''' dialogs they open: each message box is recorded in Messages and answered with the next of
+''' Answers (OK when none is queued); a handler queued with OnDialog fills the next dialog of its
+''' type.
+''' </summary>
+Public Module Ui
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of String)
+    Private ReadOnly Handlers As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+
+    Public ReadOnly Property Documents As String
+        Get
+            Return Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        End Get
+    End Property
+
+    Public Sub OnDialog(Of T As Form)(ByVal handler As Action(Of T))
+        Handlers.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) handler(CType(f, T))))
+    End Sub
+
+    ''' <summary>Runs body on a new STA thread with its own main window, disposed at the end.</summary>
+    Public Sub Run(ByVal body As Action(Of RibbonMenu))
+        Messages.Clear()
+        Answers.Clear()
+        Handlers.Clear()
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler timer.Tick, AddressOf AnswerDialogs
+                                timer.Start()
+                                Dim menu As RibbonMenu = Nothing
+                                Try
+                                    menu = nordeRen.My.MyProject.Forms.RibbonMenu
+                                    menu.Show()
+                                    body(menu)
+                                Catch ex As Exception
+                                    failure = ex
+                                Finally
+                                    timer.Stop()
+                                    If menu IsNot Nothing Then menu.Dispose()
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        If Not t.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The UI steps did not end.")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Lets the UI thread process its messages for a while.</summary>
+    Public Sub Pump(Optional ByVal milliseconds As Integer = 300)
+        Dim fine As DateTime = DateTime.Now.AddMilliseconds(milliseconds)
+        While DateTime.Now < fine
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds, or fails after a time.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10)
+        Dim fine As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not condition()
+            If DateTime.Now > fine Then Throw New TimeoutException("The condition was not met in time.")
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse f.Tag Is "answered" Then Continue For
+            If TypeOf f Is NorderenMsgBox Then
+                f.Tag = "answered"
+                Messages.Add(f.Controls("lblMessage").Text)
+                Dim answer As String = If(Answers.Count > 0, Answers.Dequeue(), "OK")
+                CType(f.Controls.Find(answer, True)(0), Button).PerformClick()
+                Return
+            End If
+            For i As Integer = 0 To Handlers.Count - 1
+                If Handlers(i).Key Is f.GetType() Then
+                    f.Tag = "answered"
+                    Dim h As Action(Of Form) = Handlers(i).Value
+                    Handlers.RemoveAt(i)
+                    h(f)
+                    Return
+                End If
+            Next
+        Next
+    End Sub
+End Module
