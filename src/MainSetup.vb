@@ -67,9 +67,11 @@ Public Class MainSetup
     Private Sub TextVolume_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextVolume.TextChanged
         cambiaStatoProgetto(sender, e)
         Try
-            ' Re-arms the slider-to-text update in case an earlier empty-text pass left it off.
-            reset = True
+            ' Raising the minimum can move the slider and raise ValueChanged, which must not write
+            ' into the box being edited. The slider-to-text update is re-armed after it.
+            reset = False
             HScrollVolume.Minimum = 1
+            reset = True
             Dim Maximum As Integer = 100
             HScrollVolume.Maximum = Maximum + Gap
             Dim start As Integer = TextVolume.Tag.IndexOf("|")
@@ -170,8 +172,9 @@ Public Class MainSetup
     Private Sub TextRate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextRate.TextChanged
         cambiaStatoProgetto(sender, e)
         Try
-            reset = True
+            reset = False
             HScrollRate.Minimum = 1
+            reset = True
             Dim Maximum As Integer = 100
             HScrollRate.Maximum = Maximum + Gap
             Dim start As Integer = TextRate.Tag.IndexOf("|")

@@ -11,7 +11,7 @@ Public Class Network
     Public Sub New()
         FormBorderStyle = FormBorderStyle.None
         BackColor = Color.LightSlateGray
-        Size = New Size(793, 433)
+        Dock = DockStyle.Fill
         AutoScroll = True
     End Sub
 

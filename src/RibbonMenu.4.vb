@@ -274,6 +274,7 @@ Partial Public Class RibbonMenu
             EnableDisableButton(True)
             StateChange = False
             ShowRightTab()
+            refresh_rec()
         End If
     End Sub
 
@@ -282,6 +283,7 @@ Partial Public Class RibbonMenu
             EnableDisableButton(True)
             StateChange = False
             ShowRightTab()
+            refresh_rec()
         End If
     End Sub
 
@@ -438,6 +440,13 @@ Partial Public Class RibbonMenu
         Dim n3 As Integer
 
         Try
+            ' The list is rebuilt from the file each time a project is created or opened.
+            itemFold.Clear()
+            Rec.Clear()
+            For Each recente As System.Windows.Forms.RibbonButton In {OpenRecPrj1But, OpenRecPrj2But, OpenRecPrj3But}
+                recente.Text = Nothing
+                recente.Enabled = True
+            Next
             dscobj = SerializazionSupport.Deserialize()
             item1 = dscobj.recent.GetItem("Recent1")
             item2 = dscobj.recent.GetItem("Recent2")
@@ -644,5 +653,26 @@ Partial Public Class RibbonMenu
                 End If
             End If
         Next
+    End Sub
+
+    ''' <summary>The Manager tab's buttons show their project form in front in Panel1.</summary>
+    Private Sub ManagerBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainBut.Click, GrammarBut.Click,
+            NetworkBut.Click, nordeRenBut.Click, UserBut.Click, TrainingBut.Click, RemappingBut.Click, RegexBut.Click, LicencesBut.Click, BNFBut.Click
+        If Not mPrjOpened Then Exit Sub
+        Dim forms As New Dictionary(Of Object, Form) From {
+            {MainBut, mFormMainSetup}, {GrammarBut, mFormGrammmar}, {NetworkBut, mFormNetwork}, {nordeRenBut, mFormLanguage},
+            {UserBut, mFormLanguageUser}, {TrainingBut, mFormLanguageTrain}, {RemappingBut, mFormRemapping}, {RegexBut, mFormRegex},
+            {LicencesBut, mFormLicence}, {BNFBut, mFormBNF}}
+        forms(sender).Show()
+        forms(sender).BringToFront()
+    End Sub
+
+    ''' <summary>A .ini or .log dropped on the ribbon or on the panel opens as one dropped on the window.</summary>
+    Private Sub Ribbon_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles ribbon.DragEnter, Panel1.DragEnter
+        Form_DragEnter(sender, e)
+    End Sub
+
+    Private Sub Ribbon_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles ribbon.DragDrop, Panel1.DragDrop
+        Form_DragDrop(sender, e)
     End Sub
 End Class

@@ -57,7 +57,7 @@ Public Class SaveProject
         End Set
     End Property
 
-    Private Sub SaveProject_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveProject_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
             ' Each save type sets its own prompt and clears the name. The stream check box is

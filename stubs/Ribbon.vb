@@ -603,7 +603,7 @@ Namespace Global.System.Windows.Forms
                 menu.Items.Add(MenuEntry(it, 0))
                 If TypeOf it Is RibbonButton Then
                     For Each d As RibbonItem In CType(it, RibbonButton).DropDownItems
-                        menu.Items.Add(MenuEntry(d, 1))
+                        If Not String.IsNullOrEmpty(d.Text) Then menu.Items.Add(MenuEntry(d, 1))
                     Next
                 End If
             Next
