@@ -26,6 +26,9 @@ Public Module Ui
         Messages.Clear()
         Answers.Clear()
         Handlers.Clear()
+        ' The project configuration is shared by the whole process, as when the program runs once.
+        Configurazione.Instance.Items.Clear()
+        Configurazione.Instance.ItemsOrig.Clear()
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
                                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
@@ -48,6 +51,34 @@ Public Module Ui
         If Not t.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The UI steps did not end.")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
+
+    ''' <summary>Raises a control's event as the user's action does, through its protected On... method.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
+                                   Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    Public Sub Click(ByVal target As Control)
+        Raise(target, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Drops a file on the main window's panel, as the user does from a file manager.</summary>
+    Public Sub DropFile(ByVal menu As RibbonMenu, ByVal file As String)
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {file})
+        Raise(menu.Panel1, "OnDragEnter", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
+        Raise(menu.Panel1, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+    End Sub
+
+    ''' <summary>A new project folder made from the shipped defaults of a language, as New makes it.</summary>
+    Public Function CopyOfDefaults(ByVal name As String, Optional ByVal lan As String = "ENG") As String
+        Dim folder As String = Path.Combine(Documents, "vo-CE Tools", "My vo-CE installations", name)
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Directory.CreateDirectory(folder)
+        For Each f As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "defaultFiles", lan))
+            File.Copy(f, Path.Combine(folder, Path.GetFileName(f)))
+        Next
+        Return Path.Combine(folder, "vo-CE.ini")
+    End Function
 
     ''' <summary>Lets the UI thread process its messages for a while.</summary>
     Public Sub Pump(Optional ByVal milliseconds As Integer = 300)
@@ -83,7 +114,8 @@ Public Module Ui
                     f.Tag = "answered"
                     Dim h As Action(Of Form) = Handlers(i).Value
                     Handlers.RemoveAt(i)
-                    h(f)
+                    ' Run after this tick, so that the message boxes the handler opens are answered.
+                    f.BeginInvoke(New MethodInvoker(Sub() h(f)))
                     Return
                 End If
             Next
