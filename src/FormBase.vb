@@ -69,6 +69,7 @@ Public Class FormBase
                     RibbonMenu.StateChange = False
                     RibbonMenu.ShowRightTab()
                     RibbonMenu.EnableDisableButton(True)
+                    RibbonMenu.refresh_rec()
                 End If
 
             ElseIf IO.Path.GetExtension(filename).ToLower = ".log" Or isOld = True Then

@@ -47,8 +47,11 @@ Public Class Grammar
     Private Sub TextBonusvalue_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBonusvalue.TextChanged
         cambiaStatoProgetto(sender, e)
         Try
-            reset = True
+            ' Raising the minimum can move the slider and raise ValueChanged, which must not write
+            ' into the box being edited. The slider-to-text update is re-armed after it.
+            reset = False
             HScrollBonusvalue.Minimum = 1
+            reset = True
             Dim max As Integer = 10000
             HScrollBonusvalue.Maximum = max + Gap
             ' The Tag has the form "[SECTION]|KEY". Only the part after "|" is used in messages,

@@ -147,4 +147,20 @@ Public Class ProjectTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ExitAndClosingTheWindowAskFirstAndCancelOrNoKeepTheProject()
+        Dim ini As String = Ui.CopyOfDefaults("ExitPlant")
+        Ui.Run(Sub(menu)
+                   Ui.DropFile(menu, ini)
+                   RibbonMenu.FormMainSetup.TextVolume.Text = "20"
+                   Ui.Answers.Enqueue("Cancel")
+                   menu.ribbon.OrbDropDown.OptionItems(0).PerformClick()
+                   Ui.Answers.Enqueue("No")
+                   menu.Close()
+                   Assert.Equal(2, Ui.Messages.Count)
+                   Assert.True(RibbonMenu.PrjOpened)
+                   Assert.True(menu.Visible)
+               End Sub)
+    End Sub
 End Class

@@ -3,7 +3,8 @@ Imports Xunit.Runners
 
 ''' <summary>
 ''' Runs this assembly's tests in its own process, with no command-line arguments (the program reads
-''' its command line at load), and ends with the line "N passed, N failed".
+''' its command line at load), and ends with the line "N passed, N failed". The variable TESTS,
+''' when set, picks the tests whose name holds it.
 ''' </summary>
 Public Module Runner
     Public Function Main(ByVal args As String()) As Integer
@@ -20,6 +21,9 @@ Public Module Runner
                                            Console.WriteLine("FAIL " & info.TestDisplayName & ": " & info.ExceptionMessage & vbLf & info.ExceptionStackTrace)
                                        End Sub
             r.OnExecutionComplete = Sub(info) done.Set()
+            ' TESTS, when set, runs only the tests whose name holds it.
+            Dim filter As String = Environment.GetEnvironmentVariable("TESTS")
+            If Not String.IsNullOrEmpty(filter) Then r.TestCaseFilter = Function(t) t.DisplayName.Contains(filter)
             r.Start(parallel:=False)
             done.WaitOne()
             While r.Status <> AssemblyRunnerStatus.Idle

@@ -48,7 +48,7 @@ Public Module Ui
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The UI steps did not end.")
+        If Not t.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The UI steps did not end. Messages: " & String.Join(" | ", Messages))
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -80,6 +80,30 @@ Public Module Ui
         Return Path.Combine(folder, "vo-CE.ini")
     End Function
 
+    ''' <summary>The text boxes of a row that a form builds at run time (Tag = row index), left to right.</summary>
+    Public Function RowBoxes(ByVal parent As Control, ByVal row As Integer) As TextBox()
+        Dim found As New List(Of TextBox)
+        Dim visit As Action(Of Control) = Nothing
+        visit = Sub(c)
+                    For Each child As Control In c.Controls
+                        If TypeOf child Is TextBox AndAlso CStr(child.Tag) = row.ToString() Then found.Add(CType(child, TextBox))
+                        visit(child)
+                    Next
+                End Sub
+        visit(parent)
+        Return found.OrderBy(Function(t) t.Left).ToArray()
+    End Function
+
+    ''' <summary>Types a text into a box and presses a key, as the user does.</summary>
+    Public Sub TypeAndPress(ByVal box As TextBox, ByVal text As String, Optional ByVal key As Keys = Keys.Enter)
+        box.Text = text
+        Raise(box, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    Public Function FormOf(Of T As Form)() As T
+        Return RibbonMenu.Forms.OfType(Of T)().First()
+    End Function
+
     ''' <summary>Lets the UI thread process its messages for a while.</summary>
     Public Sub Pump(Optional ByVal milliseconds As Integer = 300)
         Dim fine As DateTime = DateTime.Now.AddMilliseconds(milliseconds)
@@ -101,12 +125,12 @@ Public Module Ui
 
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse f.Tag Is "answered" Then Continue For
+            If f.IsDisposed OrElse Not f.Visible OrElse f.Tag Is "answered" Then Continue For
             If TypeOf f Is NorderenMsgBox Then
                 f.Tag = "answered"
                 Messages.Add(f.Controls("lblMessage").Text)
-                Dim answer As String = If(Answers.Count > 0, Answers.Dequeue(), "OK")
-                CType(f.Controls.Find(answer, True)(0), Button).PerformClick()
+                Dim button As Button = CType(f.Controls.Find(If(Answers.Count > 0, Answers.Dequeue(), "OK"), True)(0), Button)
+                f.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
                 Return
             End If
             For i As Integer = 0 To Handlers.Count - 1
