@@ -1,10 +1,6 @@
 ''' <summary>The forms of the Manager tab: their edits reach vo-CE.ini, and the rules they check.</summary>
 Public Class ManagerFormTests
 
-    Private Shared Function IniValue(ByVal ini As String, ByVal key As String) As String
-        Return File.ReadAllLines(ini).First(Function(l) l.StartsWith(key & "=")).Substring(key.Length + 1)
-    End Function
-
     Private Shared Sub Save(ByVal menu As RibbonMenu)
         menu.ribbon.OrbDropDown.MenuItems(2).PerformClick()
     End Sub
@@ -31,15 +27,15 @@ Public Class ManagerFormTests
                    Save(menu)
                    Assert.Empty(Ui.Messages)
                End Sub)
-        Assert.Equal("30", IniValue(ini, "BATTERYLEVEL"))
-        Assert.Equal("70", IniValue(ini, "CONFIDENCE"))
-        Assert.Equal("2323", IniValue(ini, "PORT"))
-        Assert.Equal("Ready", IniValue(ini, "VOCESTARTED"))
-        Assert.Equal("again", IniValue(ini, "REPEATSTR"))
-        Assert.Equal("STOP", IniValue(ini, "TRAININGENDWORD"))
-        Assert.Equal("1", IniValue(ini, "BEEP"))
-        Assert.Equal("HELLO-072073", IniValue(ini, "WORD3"))
-        Assert.Equal("0123456789abcdef0123456789abcd", IniValue(ini, "LICENCE1"))
+        Assert.Equal("30", Ui.IniValue(ini, "BATTERYLEVEL"))
+        Assert.Equal("70", Ui.IniValue(ini, "CONFIDENCE"))
+        Assert.Equal("2323", Ui.IniValue(ini, "PORT"))
+        Assert.Equal("Ready", Ui.IniValue(ini, "VOCESTARTED"))
+        Assert.Equal("again", Ui.IniValue(ini, "REPEATSTR"))
+        Assert.Equal("STOP", Ui.IniValue(ini, "TRAININGENDWORD"))
+        Assert.Equal("1", Ui.IniValue(ini, "BEEP"))
+        Assert.Equal("HELLO-072073", Ui.IniValue(ini, "WORD3"))
+        Assert.Equal("0123456789abcdef0123456789abcd", Ui.IniValue(ini, "LICENCE1"))
     End Sub
 
     <Fact>
@@ -118,9 +114,9 @@ Public Class ManagerFormTests
                    Save(menu)
                End Sub)
         Dim lines As String() = File.ReadAllLines(ini)
-        Assert.Equal("33", IniValue(ini, "VOLUME"))
+        Assert.Equal("33", Ui.IniValue(ini, "VOLUME"))
         ' A value the old file lacks takes the default.
-        Assert.Equal("50", IniValue(ini, "RATE"))
+        Assert.Equal("50", Ui.IniValue(ini, "RATE"))
         Dim group As Func(Of String, String()) = Function(g) lines.SkipWhile(Function(l) l <> g).Skip(1).TakeWhile(Function(l) l <> "").ToArray()
         Assert.Equal({"AUTOENTER=1", "BEEP=0", "BEEPWAV=", "REMAPFIRSTMATCH=0", "RECOGNIZEONLYFIRSTUTTERANCE=0", "WORD1=A-065"}, group("[REMAPPING]"))
         Assert.Equal({"REGEXP_X=^x$"}, group("[REGEX]"))

@@ -5,10 +5,6 @@ Public Class ProjectTests
         Return menu.ribbon.OrbDropDown.MenuItems(index)
     End Function
 
-    Private Shared Function IniValue(ByVal ini As String, ByVal key As String) As String
-        Return File.ReadAllLines(ini).First(Function(l) l.StartsWith(key & "=")).Substring(key.Length + 1)
-    End Function
-
     <Fact>
     Public Sub NewCreatesTheProjectFromTheLanguageDefaultsAndOpensIt()
         Dim folder As String = Path.Combine(Ui.Documents, "vo-CE Tools", "My vo-CE installations", "NewPlant")
@@ -31,7 +27,7 @@ Public Class ProjectTests
                    Assert.Equal(ini, SerializazionSupport.Deserialize().recent.GetItem("Recent1").folder)
                    Assert.Equal(ini, CType(Orb(menu, 1), System.Windows.Forms.RibbonButton).DropDownItems(1).ToolTip)
                End Sub)
-        Assert.Equal("ENG", IniValue(ini, "TLW"))
+        Assert.Equal("ENG", Ui.IniValue(ini, "TLW"))
     End Sub
 
     <Fact>
@@ -81,7 +77,7 @@ Public Class ProjectTests
                    Orb(menu, 2).PerformClick()
                    Assert.False(menu.Text.EndsWith("*"))
                End Sub)
-        Assert.Equal("75", IniValue(ini, "VOLUME"))
+        Assert.Equal("75", Ui.IniValue(ini, "VOLUME"))
     End Sub
 
     <Fact>
@@ -101,9 +97,9 @@ Public Class ProjectTests
                    Assert.Empty(Ui.Messages)
                    Assert.Equal("vo-CE Tools - " & Path.Combine(copy, "vo-CE.ini"), menu.Text)
                End Sub)
-        Assert.Equal("60", IniValue(Path.Combine(copy, "vo-CE.ini"), "RATE"))
+        Assert.Equal("60", Ui.IniValue(Path.Combine(copy, "vo-CE.ini"), "RATE"))
         Assert.True(File.Exists(Path.Combine(copy, "default_eng.bnf")))
-        Assert.Equal("50", IniValue(ini, "RATE"))
+        Assert.Equal("50", Ui.IniValue(ini, "RATE"))
     End Sub
 
     <Fact>
@@ -122,7 +118,7 @@ Public Class ProjectTests
                    Assert.Equal(2, Ui.Messages.Count)
                    Assert.Contains("is not saved", Ui.Messages(0))
                End Sub)
-        Assert.Equal("80", IniValue(ini, "VOLUME"))
+        Assert.Equal("80", Ui.IniValue(ini, "VOLUME"))
     End Sub
 
     <Fact>

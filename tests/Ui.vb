@@ -100,6 +100,11 @@ Public Module Ui
         Raise(box, "OnKeyDown", New KeyEventArgs(key))
     End Sub
 
+    ''' <summary>The value of a key as the file holds it.</summary>
+    Public Function IniValue(ByVal ini As String, ByVal key As String) As String
+        Return File.ReadAllLines(ini).First(Function(l) l.StartsWith(key & "=")).Substring(key.Length + 1)
+    End Function
+
     Public Function FormOf(Of T As Form)() As T
         Return RibbonMenu.Forms.OfType(Of T)().First()
     End Function
