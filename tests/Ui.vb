@@ -49,17 +49,19 @@ Public Module Ui
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         If Not t.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The UI steps did not end. Messages: " & String.Join(" | ", Messages))
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        If failure IsNot Nothing Then Throw New Exception(failure.GetBaseException().Message, failure)
     End Sub
 
     ''' <summary>Raises a control's event as the user's action does, through its protected On... method.</summary>
     Public Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal args As EventArgs)
-        target.GetType().GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
-                                   Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+        target.GetType().GetMethods(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).
+            First(Function(m) m.Name = onMethod AndAlso m.GetParameters().Length = 1 AndAlso m.GetParameters()(0).ParameterType.IsInstanceOfType(args)).
+            Invoke(target, {args})
     End Sub
 
+    ''' <summary>Clicks a control: a mouse click raises Click with its MouseEventArgs.</summary>
     Public Sub Click(ByVal target As Control)
-        Raise(target, "OnClick", EventArgs.Empty)
+        Raise(target, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
     End Sub
 
     ''' <summary>Drops a file on the main window's panel, as the user does from a file manager.</summary>
