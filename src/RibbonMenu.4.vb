@@ -675,4 +675,85 @@ Partial Public Class RibbonMenu
     Private Sub Ribbon_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles ribbon.DragDrop, Panel1.DragDrop
         Form_DragDrop(sender, e)
     End Sub
+
+#Region "Log tab"
+    Private Sub OpenLogBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenLogBut.Click
+        OpenProject.OpenType = OpenProject.TipoApertura.LogFile
+        ViewLog.FilePressed = True
+        mFormViewLog.OpenLogFilePress()
+    End Sub
+
+    Private Sub SimulationBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SimulationBut.Click
+        mFormViewLog.StartSimServer()
+    End Sub
+
+    Private Sub OnLineBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OnLineBut.Click
+        mFormViewLog.StartOnLineServer()
+    End Sub
+
+    ''' <summary>Saves the received bytes as a .log file; with "clear stream" ticked they start afresh.</summary>
+    Private Sub SaveLogBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveBut.Click
+        SaveProject.SaveType = SaveProject.TipoSalvataggio.LogFile
+        SaveProject.ShowDialog()
+        If SaveProject.OutDir = "" Then Exit Sub
+        ViewLog.WriteLog(SaveProject.OutDir)
+        If SaveProject.CleanStream Then ViewLog.TotalBytes = Nothing
+    End Sub
+
+    Private Sub CleanBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CleanBut.Click
+        mFormViewLog.lstViewLog.Items.Clear()
+    End Sub
+
+    ''' <summary>A toggle's state shows on its button as the on or off image.</summary>
+    Private Shared Function StatoImmagine(ByVal acceso As Boolean) As System.Drawing.Image
+        Return If(acceso, My.Resources.onicon, My.Resources.off)
+    End Function
+
+    Private Sub ScrollListBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ScrollListBut.Click
+        mFormViewLog.ScrollList = Not mFormViewLog.ScrollList
+        ScrollListBut.SmallImage = StatoImmagine(mFormViewLog.ScrollList)
+        mFormViewLog.chkScrool_Click(sender, e)
+    End Sub
+
+    ''' <summary>Shows Server and Client lines decoded as 5250 (EBCDIC), reloading an open file.</summary>
+    Private Sub EBCDICBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EBCDICBut.Click
+        mFormViewLog.Check5250 = Not mFormViewLog.Check5250
+        EBCDICBut.SmallImage = StatoImmagine(mFormViewLog.Check5250)
+        If mFormViewLog.LogFileOpened Then
+            ViewLog.FilePressed = False
+            mFormViewLog.OpenLogFilePress()
+        End If
+    End Sub
+
+    Private Sub GoToLineTxt_TextBoxTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GoToLineTxt.TextBoxTextChanged
+        mFormViewLog.txtGoToItem_TextChanged(GoToLineTxt.TextBoxText)
+    End Sub
+
+    Private Sub SearchBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SearchBut.Click
+        ViewLog.TxtToSearch = SearchTxt.TextBoxText
+        mFormViewLog.txtSearch(SearchTxt.TextBoxText)
+    End Sub
+
+    ''' <summary>Flips the search direction; the arrow points the way the search goes.</summary>
+    Private Sub UpDownBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpDownBut.Click
+        mFormViewLog.SearchUp = Not mFormViewLog.SearchUp
+        Dim freccia As System.Drawing.Image = CType(My.Resources.FrecciaGiu.Clone(), System.Drawing.Image)
+        If mFormViewLog.SearchUp Then freccia.RotateFlip(System.Drawing.RotateFlipType.Rotate180FlipNone)
+        UpDownBut.SmallImage = freccia
+    End Sub
+
+    Private Sub LSettingsBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LSettingsBut.Click
+        mFormViewLog.OpenSettings()
+    End Sub
+
+    Private Sub PlayBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlayBut.Click
+        mFormViewLog.cmdPlayItem()
+    End Sub
+
+    ''' <summary>With Reply on, each message the device sends plays the next Server line.</summary>
+    Private Sub ReplyBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReplyBut.Click
+        ViewLog.AutoLog = Not ViewLog.AutoLog
+        ReplyBut.SmallImage = StatoImmagine(ViewLog.AutoLog)
+    End Sub
+#End Region
 End Class

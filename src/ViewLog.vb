@@ -160,7 +160,7 @@ Public Class ViewLog
             Me.Cursor = Cursors.WaitCursor
             OpenLogfile()
             Me.Cursor = Cursors.Default
-            Dim count As Integer = FileName.LastIndexOf("\")
+            Dim count As Integer = FileName.LastIndexOf(IO.Path.DirectorySeparatorChar)
             NomeLogFile = FileName.Substring(count + 1, FileName.Length - count - 1)
             itemServer = 0
             LogFileOpened = True
@@ -170,7 +170,7 @@ Public Class ViewLog
             Me.Cursor = Cursors.WaitCursor
             OpenLogfile()
             Me.Cursor = Cursors.Default
-            Dim count As Integer = FileName.LastIndexOf("\")
+            Dim count As Integer = FileName.LastIndexOf(IO.Path.DirectorySeparatorChar)
             NomeLogFile = FileName.Substring(count + 1, FileName.Length - count - 1)
             itemServer = 0
             LogFileOpened = True
@@ -239,7 +239,7 @@ Public Class ViewLog
                     kk += 1
                 End While
 
-                Dim lungValuebytes(lungValue) As Byte
+                Dim lungValuebytes(lungValue - 1) As Byte
                 For j As Integer = 1 To lungValue
                     lungValuebytes(j - 1) = result.ReadByte()
                 Next
@@ -943,7 +943,7 @@ Public Class ViewLog
                                 frase = ""
                                 stato = 3
                             End If
-                            ReDim count(lunghezzaInt)
+                            ReDim count(lunghezzaInt - 1)
                         Catch ex As Exception
                             frase = "Error during analysis of streaming"
                             insertFrase()

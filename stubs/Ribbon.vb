@@ -183,6 +183,9 @@ Namespace Global.System.Windows.Forms
         Private mTextBoxText As String = ""
         Friend Box As TextBox
 
+        ''' <summary>Raised when the text changes, typed or set.</summary>
+        Public Event TextBoxTextChanged As EventHandler
+
         Public Property TextBoxWidth As Integer = 100
 
         Public Property TextBoxText As String
@@ -190,8 +193,10 @@ Namespace Global.System.Windows.Forms
                 Return mTextBoxText
             End Get
             Set(ByVal value As String)
+                If value = mTextBoxText Then Return
                 mTextBoxText = value
                 If Box IsNot Nothing AndAlso Box.Text <> value Then Box.Text = value
+                RaiseEvent TextBoxTextChanged(Me, EventArgs.Empty)
             End Set
         End Property
     End Class

@@ -81,6 +81,24 @@ Namespace Winsock_Orcas
         Private mState As WinsockStates = WinsockStates.Closed
         Private ReadOnly mReceived As New List(Of Byte)
         Private ReadOnly mLock As New Object
+        Private ReadOnly mMarshal As System.Windows.Forms.Control
+
+        Public Sub New()
+            ' Made on a UI thread, the component raises its events there through a control of its own.
+            If TypeOf SynchronizationContext.Current Is System.Windows.Forms.WindowsFormsSynchronizationContext Then
+                mMarshal = New System.Windows.Forms.Control()
+                mMarshal.CreateControl()
+            End If
+        End Sub
+
+        ''' <summary>Runs an event on the thread that made the component, waiting for it.</summary>
+        Private Sub Raise(ByVal raiseEvent1 As Action)
+            If mMarshal Is Nothing OrElse Not mMarshal.InvokeRequired Then
+                raiseEvent1()
+            ElseIf Not mMarshal.IsDisposed Then
+                mMarshal.Invoke(raiseEvent1)
+            End If
+        End Sub
 
         Public Property LegacySupport As Boolean
         Public Property BufferSize As Integer = 8192
@@ -117,12 +135,12 @@ Namespace Winsock_Orcas
             Catch ex As Exception
                 sock.Close()
                 mState = WinsockStates.Closed
-                RaiseEvent ErrorReceived(Me, New WinsockErrorReceivedEventArgs(ex.Message))
+                Raise(Sub() RaiseEvent ErrorReceived(Me, New WinsockErrorReceivedEventArgs(ex.Message)))
                 Return
             End Try
             mSock = sock
             mState = WinsockStates.Connected
-            RaiseEvent Connected(Me, New WinsockConnectedEventArgs(host, port))
+            Raise(Sub() RaiseEvent Connected(Me, New WinsockConnectedEventArgs(host, port)))
             ReceiveLoop(sock)
         End Sub
 
@@ -145,7 +163,7 @@ Namespace Winsock_Orcas
                 Catch
                     Return
                 End Try
-                RaiseEvent ConnectionRequest(Me, New WinsockConnectionRequestEventArgs(client))
+                Raise(Sub() RaiseEvent ConnectionRequest(Me, New WinsockConnectionRequestEventArgs(client)))
             Loop
         End Sub
 
@@ -160,7 +178,7 @@ Namespace Winsock_Orcas
             Dim t As New Thread(Sub() ReceiveLoop(client))
             t.IsBackground = True
             t.Start()
-            RaiseEvent Connected(Me, New WinsockConnectedEventArgs(RemoteHost, RemotePort))
+            Raise(Sub() RaiseEvent Connected(Me, New WinsockConnectedEventArgs(RemoteHost, RemotePort)))
         End Sub
 
         Private Sub ReceiveLoop(ByVal sock As System.Net.Sockets.Socket)
@@ -178,7 +196,7 @@ Namespace Winsock_Orcas
                     mSock = Nothing
                     sock.Close()
                     mState = WinsockStates.Closed
-                    RaiseEvent Disconnected(Me, EventArgs.Empty)
+                    Raise(Sub() RaiseEvent Disconnected(Me, EventArgs.Empty))
                     Return
                 End If
                 SyncLock mLock
@@ -186,7 +204,7 @@ Namespace Winsock_Orcas
                         mReceived.Add(buffer(i))
                     Next
                 End SyncLock
-                RaiseEvent DataArrival(Me, New WinsockDataArrivalEventArgs(n))
+                Raise(Sub() RaiseEvent DataArrival(Me, New WinsockDataArrivalEventArgs(n)))
             Loop
         End Sub
 
@@ -200,16 +218,16 @@ Namespace Winsock_Orcas
             End If
             Dim sock As System.Net.Sockets.Socket = mSock
             If sock Is Nothing OrElse mState <> WinsockStates.Connected Then
-                RaiseEvent ErrorReceived(Me, New WinsockErrorReceivedEventArgs("Not connected."))
+                Raise(Sub() RaiseEvent ErrorReceived(Me, New WinsockErrorReceivedEventArgs("Not connected.")))
                 Return
             End If
             Try
                 sock.Send(bytes)
             Catch ex As Exception
-                RaiseEvent ErrorReceived(Me, New WinsockErrorReceivedEventArgs(ex.Message))
+                Raise(Sub() RaiseEvent ErrorReceived(Me, New WinsockErrorReceivedEventArgs(ex.Message)))
                 Return
             End Try
-            RaiseEvent SendComplete(Me, New WinsockSendEventArgs(bytes.Length))
+            Raise(Sub() RaiseEvent SendComplete(Me, New WinsockSendEventArgs(bytes.Length)))
         End Sub
 
         ''' <summary>Returns the bytes received since the last call, as Byte().</summary>
@@ -240,6 +258,7 @@ Namespace Winsock_Orcas
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             Close()
+            If mMarshal IsNot Nothing Then mMarshal.Dispose()
             MyBase.Dispose(disposing)
         End Sub
     End Class

@@ -121,10 +121,10 @@ Public Module Ui
     End Sub
 
     ''' <summary>Pumps messages until the condition holds, or fails after a time.</summary>
-    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10)
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal what As String, Optional ByVal seconds As Integer = 10)
         Dim fine As DateTime = DateTime.Now.AddSeconds(seconds)
         While Not condition()
-            If DateTime.Now > fine Then Throw New TimeoutException("The condition was not met in time.")
+            If DateTime.Now > fine Then Throw New TimeoutException("Waited in vain for " & what & ". Messages: " & String.Join(" | ", Messages))
             Application.DoEvents()
             Thread.Sleep(10)
         End While

@@ -38,7 +38,7 @@ Namespace My.Resources
         Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("nordeRen.Resources", GetType(Resources).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New CachingResourceManager("nordeRen.Resources", GetType(Resources).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
@@ -298,5 +298,31 @@ Namespace My.Resources
                 Return CType(obj, System.Drawing.Bitmap)
             End Get
         End Property
+
+        '''<summary>
+        '''  Keeps each object it reads, as the framework's resource set does, so that a resource read
+        '''  twice is the same instance: the Log tab tells its buttons' states apart by comparing
+        '''  their images with these by reference.
+        '''</summary>
+        Private NotInheritable Class CachingResourceManager
+            Inherits Global.System.Resources.ResourceManager
+
+            Private ReadOnly cache As New Global.System.Collections.Generic.Dictionary(Of String, Object)
+
+            Public Sub New(ByVal baseName As String, ByVal assembly As Global.System.Reflection.Assembly)
+                MyBase.New(baseName, assembly)
+            End Sub
+
+            Public Overrides Function GetObject(ByVal name As String, ByVal culture As Global.System.Globalization.CultureInfo) As Object
+                SyncLock cache
+                    Dim value As Object = Nothing
+                    If Not cache.TryGetValue(name, value) Then
+                        value = MyBase.GetObject(name, culture)
+                        cache(name) = value
+                    End If
+                    Return value
+                End SyncLock
+            End Function
+        End Class
     End Module
 End Namespace
