@@ -183,10 +183,10 @@ Public Class LogAcquire
             nomepath = System.IO.Path.Combine(nomepath, "vo-CE Tools")
 
             'creazione cartella scelta per il download dei log
-            IO.Directory.CreateDirectory(nomepath & "\Log\" & sender.RemoteHost & "\" & Now.Day.ToString("00") & "-" & Now.Month.ToString("00") & "-" & Now.Year.ToString("00"))
+            IO.Directory.CreateDirectory(Path.Combine(nomepath, "Log", sender.RemoteHost, Now.Day.ToString("00") & "-" & Now.Month.ToString("00") & "-" & Now.Year.ToString("00")))
             ' The folder is Documents\vo-CE Tools\Log\<ip>\dd-MM-yyyy. The "00" format only pads,
             ' so the year keeps all four digits.
-            nomepath = nomepath & "\Log\" & sender.RemoteHost & "\" & Now.Day.ToString("00") & "-" & Now.Month.ToString("00") & "-" & Now.Year.ToString("00")
+            nomepath = Path.Combine(nomepath, "Log", sender.RemoteHost, Now.Day.ToString("00") & "-" & Now.Month.ToString("00") & "-" & Now.Year.ToString("00"))
         Catch
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error creating the log file folder.")
             Exit Sub

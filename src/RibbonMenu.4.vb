@@ -755,5 +755,14 @@ Partial Public Class RibbonMenu
         ViewLog.AutoLog = Not ViewLog.AutoLog
         ReplyBut.SmallImage = StatoImmagine(ViewLog.AutoLog)
     End Sub
+
+    ''' <summary>Shows the log acquisition with its device list beside it.</summary>
+    Private Sub LogAcquireBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LogAcquireBut.Click
+        mFormLogAcquire.Show()
+        mFormLogAcquire.BringToFront()
+        mFormIPDevLogAcq.CheckModify()
+        mFormIPDevLogAcq.Show()
+        mFormIPDevLogAcq.BringToFront()
+    End Sub
 #End Region
 End Class
