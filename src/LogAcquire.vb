@@ -458,7 +458,7 @@ Public Class LogAcquire
         End If
     End Sub
     'controllo il formaro dell'ip
-    Private Function checkip(ByVal ip As String) As Boolean
+    Friend Shared Function checkip(ByVal ip As String) As Boolean
 
         Try
             Dim elem() As String

@@ -1,13 +1,38 @@
 ''' <summary>
-''' Sends to each device marked in its device list, through Socket, and shows what each reports.
+''' Sends a message typed by the user to each device marked in its device list (FormIPDevMes),
+''' wrapped in the project's start and stop tags so that the device speaks it.
 ''' </summary>
 Public Class Messenger
-    Inherits FormBase
-    Implements Observer
+    Inherits FormInvio
 
-    Public Overloads Sub Update(ByVal sender As Object, ByVal e As EventArgs, ByVal Tipo As TipoDato) Implements Observer.Update
+    Friend WithEvents MessageTxt As New TextBox
+    Friend WithEvents SendBut As New VistaButtonTest.VistaButton
+
+    Public Sub New()
+        MyBase.New(TipoForm.Messenger)
+        Dim etichetta As New Label With {.Text = "Message", .Location = New Point(447, 20), .AutoSize = True, .ForeColor = Color.White,
+                                         .Font = New Font("Calibri", 11.25!, FontStyle.Bold)}
+        MessageTxt.SetBounds(450, 42, 320, 110)
+        MessageTxt.Multiline = True
+        MessageTxt.Font = New Font("Calibri", 11.25!)
+        SendBut.SetBounds(450, 165, 98, 40)
+        SendBut.ButtonText = "Send"
+        SendBut.ButtonColor = Color.DimGray
+        SendBut.BaseColor = Color.DimGray
+        SendBut.GlowColor = Color.White
+        SendBut.CornerRadius = 3
+        Controls.AddRange(New Control() {etichetta, MessageTxt, SendBut})
     End Sub
 
-    Public Overloads Sub Update(ByVal sender As Object, ByVal e As EventArgs, ByVal Tipo As TipoDato, ByVal Form As TipoForm) Implements Observer.Update
+    Private Sub SendBut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SendBut.Click
+        If MessageTxt.Text.Trim = "" Then
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Write the message to send.")
+            Exit Sub
+        End If
+        Invia(RibbonMenu.FormIPDevMes, Utility.TestoDaPronunciare(MessageTxt.Text))
+    End Sub
+
+    Private Sub SendBut_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles SendBut.KeyDown
+        If e.KeyCode = Keys.Enter Then SendBut_Click(sender, e)
     End Sub
 End Class

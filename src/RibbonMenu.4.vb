@@ -765,4 +765,24 @@ Partial Public Class RibbonMenu
         mFormIPDevLogAcq.BringToFront()
     End Sub
 #End Region
+
+#Region "Supervisor tab"
+    ''' <summary>Shows a sending form of the Supervisor tab with its device list beside it.</summary>
+    Private Sub MostraConDispositivi(ByVal form As Form, ByVal dispositivi As IPDevices)
+        If Not mPrjOpened Then Exit Sub
+        form.Show()
+        form.BringToFront()
+        dispositivi.CheckModify()
+        dispositivi.Show()
+        dispositivi.BringToFront()
+    End Sub
+
+    Private Sub MessengerBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MessengerBut.Click
+        MostraConDispositivi(mFormMessenger, mFormIPDevMes)
+    End Sub
+
+    Private Sub AudioSampBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AudioSampBut.Click
+        MostraConDispositivi(mFormStoreSoundSamples, mFormIPDevStoSouSam)
+    End Sub
+#End Region
 End Class

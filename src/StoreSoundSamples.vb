@@ -1,12 +1,12 @@
 ''' <summary>
-''' Sends to each device marked in its device list, through Socket, and shows what each reports.
+''' Sends a sound sample (.raw file) picked by the user to each device marked in its device list
+''' (FormIPDevStoSouSam).
 ''' </summary>
 Public Class StoreSoundSamples
-    Inherits FormBase
-    Implements Observer
+    Inherits FormInvio
 
     Private Shared mFolder As String = ""
-    ''' <summary>The folder the last sound sample was picked from.</summary>
+    ''' <summary>The folder the last sound sample was picked from, where OpenProject starts.</summary>
     Public Shared Property Folder() As String
         Get
             Return mFolder
@@ -16,9 +16,42 @@ Public Class StoreSoundSamples
         End Set
     End Property
 
-    Public Overloads Sub Update(ByVal sender As Object, ByVal e As EventArgs, ByVal Tipo As TipoDato) Implements Observer.Update
+    Friend WithEvents SampleTxt As New TextBox
+    Friend WithEvents SelectBut As New VistaButtonTest.VistaButton
+    Friend WithEvents SendBut As New VistaButtonTest.VistaButton
+
+    Public Sub New()
+        MyBase.New(TipoForm.StoreSoundSamples)
+        Dim etichetta As New Label With {.Text = "Sound sample (*.raw)", .Location = New Point(447, 20), .AutoSize = True, .ForeColor = Color.White,
+                                         .Font = New Font("Calibri", 11.25!, FontStyle.Bold)}
+        SampleTxt.SetBounds(450, 42, 320, 23)
+        SampleTxt.ReadOnly = True
+        Dim bottoni As VistaButtonTest.VistaButton() = {SelectBut, SendBut}
+        For i As Integer = 0 To 1
+            bottoni(i).SetBounds(450 + i * 110, 80, 98, 40)
+            bottoni(i).ButtonText = If(i = 0, "Select", "Send")
+            bottoni(i).ButtonColor = Color.DimGray
+            bottoni(i).BaseColor = Color.DimGray
+            bottoni(i).GlowColor = Color.White
+            bottoni(i).CornerRadius = 3
+        Next
+        Controls.AddRange(New Control() {etichetta, SampleTxt, SelectBut, SendBut})
     End Sub
 
-    Public Overloads Sub Update(ByVal sender As Object, ByVal e As EventArgs, ByVal Tipo As TipoDato, ByVal Form As TipoForm) Implements Observer.Update
+    Private Sub SelectBut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectBut.Click
+        OpenProject.OpenType = OpenProject.TipoApertura.RawFile
+        OpenProject.ShowDialog()
+        If OpenProject.OutDir = "" Then Exit Sub
+        SampleTxt.Text = OpenProject.OutDir
+        Folder = IO.Path.GetDirectoryName(OpenProject.OutDir)
+    End Sub
+
+    Private Sub SendBut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SendBut.Click
+        If SampleTxt.Text = "" Then
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Select the sound sample to send.")
+            Exit Sub
+        End If
+        ' One character a byte, so the sample's bytes reach the device as they are.
+        Invia(RibbonMenu.FormIPDevStoSouSam, System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(SampleTxt.Text)))
     End Sub
 End Class

@@ -349,4 +349,21 @@ Public Class Utility
         Return res
     End Function
 
+
+    ''' <summary>
+    ''' Turns a tag stored as three-digit codes (STARTSPEAK, STOPSPEAK) into its characters, as the
+    ''' training listener does: "060060" gives "&lt;&lt;".
+    ''' </summary>
+    Public Shared Function DecodificaTag(ByVal codici As String) As String
+        Dim testo As String = ""
+        For i As Integer = 1 To Len(codici) Step 3
+            testo = testo & Chr(Int(Mid$(codici, i, 3)))
+        Next
+        Return testo
+    End Function
+
+    ''' <summary>The text wrapped in the open project's start and stop tags, so the device speaks it.</summary>
+    Public Shared Function TestoDaPronunciare(ByVal testo As String) As String
+        Return DecodificaTag(Configurazione.Instance.GetItem("STARTSPEAK").Valore) & testo & DecodificaTag(Configurazione.Instance.GetItem("STOPSPEAK").Valore)
+    End Function
 End Class

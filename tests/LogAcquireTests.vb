@@ -9,19 +9,6 @@ Public Class LogAcquireTests
         Return RibbonMenu.FormIPDevLogAcq
     End Function
 
-    ''' <summary>Adds a device with the New icon, typing its IP and description.</summary>
-    Private Shared Sub AddDevice(ByVal ip As String, ByVal description As String)
-        Ui.Click(Devices().IconOpen)
-        Dim row As TextBox() = Ui.RowBoxes(Devices(), Devices().Table.Count - 1)
-        row(0).Text = ip
-        Ui.TypeAndPress(row(1), description)
-    End Sub
-
-    Private Shared Sub Mark(ByVal row As Integer)
-        Ui.Click(Devices().Controls.OfType(Of Panel).SelectMany(Function(p) p.Controls.OfType(Of PictureBox)).
-                 First(Function(p) p.Image Is Devices().IconMark.Image AndAlso CStr(p.Tag) = row.ToString()))
-    End Sub
-
     Private Shared Function StoredDevices() As String()
         Using cn As New SqliteConnection("Data Source=" & Path.Combine(Ui.Documents, "vo-CE Tools", "database", "vo-CEip.mdb"))
             cn.Open()
@@ -40,8 +27,8 @@ Public Class LogAcquireTests
         Ui.Run(Sub(menu)
                    menu.LogAcquireBut.PerformClick()
                    Dim before As Integer = Devices().Table.Count
-                   AddDevice("10.9.8.7", "Line 1")
-                   AddDevice("10.9.8.7", "Line 2")
+                   Ui.AddDevice(Devices(), "10.9.8.7", "Line 1")
+                   Ui.AddDevice(Devices(), "10.9.8.7", "Line 2")
                    Assert.Equal({"IP Address 10.9.8.7 already exists. Delete and retry"}, Ui.Messages.ToArray())
                    Assert.Contains("10.9.8.7=Line 1", StoredDevices())
                    Assert.Equal(before + 2, Devices().Table.Count)
@@ -58,8 +45,7 @@ Public Class LogAcquireTests
             LogSettings.RemotePort = CType(device.LocalEndpoint, IPEndPoint).Port.ToString()
             Ui.Run(Sub(menu)
                        menu.LogAcquireBut.PerformClick()
-                       If Not StoredDevices().Any(Function(d) d.StartsWith("127.0.0.1=")) Then AddDevice("127.0.0.1", "This machine")
-                       Mark(Devices().Table.Cast(Of DictionaryEntry).First(Function(d) CType(d.Value, Mesvalues).Name.Text = "127.0.0.1").Key)
+                       Ui.MarkDevices(Devices(), "127.0.0.1")
                        Dim acquire As LogAcquire = Ui.FormOf(Of LogAcquire)()
                        Ui.Click(acquire.DownloadBut)
                        Ui.WaitFor(Function() device.Pending(), "the device to be called")
@@ -91,8 +77,7 @@ Public Class LogAcquireTests
                    menu.LogAcquireBut.PerformClick()
                    Dim acquire As LogAcquire = Ui.FormOf(Of LogAcquire)()
                    Ui.Click(acquire.DownloadBut)
-                   AddDevice("300.1.1.1", "Wrong")
-                   Mark(Devices().Table.Count - 1)
+                   Ui.MarkDevices(Devices(), "300.1.1.1")
                    Ui.Click(acquire.DownloadBut)
                    Assert.Equal({"No device selected. Please select an IP Address", "Ip 300.1.1.1 is not in the right format"}, Ui.Messages.ToArray())
                End Sub)

@@ -29,6 +29,10 @@ Public Module Ui
         ' The project configuration is shared by the whole process, as when the program runs once.
         Configurazione.Instance.Items.Clear()
         Configurazione.Instance.ItemsOrig.Clear()
+        ' Each test starts from the databases and settings shipped beside the program, which it copies
+        ' at load when they are missing.
+        Dim database As String = Path.Combine(Documents, "vo-CE Tools", "database")
+        If Directory.Exists(database) Then Directory.Delete(database, True)
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
                                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
@@ -106,6 +110,34 @@ Public Module Ui
     Public Function IniValue(ByVal ini As String, ByVal key As String) As String
         Return File.ReadAllLines(ini).First(Function(l) l.StartsWith(key & "=")).Substring(key.Length + 1)
     End Function
+
+    ''' <summary>Adds a device to a device list with the New icon, typing its IP and description.</summary>
+    Public Sub AddDevice(ByVal devices As IPDevices, ByVal ip As String, ByVal description As String)
+        Click(devices.IconOpen)
+        Dim row As TextBox() = RowBoxes(devices, devices.Table.Count - 1)
+        row(0).Text = ip
+        TypeAndPress(row(1), description)
+    End Sub
+
+    Private Function RowOf(ByVal devices As IPDevices, ByVal ip As String) As Object
+        Return devices.Table.Cast(Of DictionaryEntry).FirstOrDefault(Function(d) CType(d.Value, Mesvalues).Name.Text = ip).Key
+    End Function
+
+    ''' <summary>Adds the devices missing from the list (adding rebuilds the rows and clears their marks).</summary>
+    Public Sub EnsureDevices(ByVal devices As IPDevices, ByVal ParamArray ips As String())
+        For Each ip As String In ips
+            If RowOf(devices, ip) Is Nothing Then AddDevice(devices, ip, "Device " & ip)
+        Next
+    End Sub
+
+    ''' <summary>Marks devices of the list with their check icons, adding the missing ones first.</summary>
+    Public Sub MarkDevices(ByVal devices As IPDevices, ByVal ParamArray ips As String())
+        EnsureDevices(devices, ips)
+        For Each ip As String In ips
+            Click(devices.Controls.OfType(Of Panel).SelectMany(Function(p) p.Controls.OfType(Of PictureBox)).
+                  First(Function(p) p.Image Is devices.IconMark.Image AndAlso CStr(p.Tag) = RowOf(devices, ip).ToString()))
+        Next
+    End Sub
 
     Public Function FormOf(Of T As Form)() As T
         Return RibbonMenu.Forms.OfType(Of T)().First()
