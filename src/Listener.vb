@@ -71,7 +71,7 @@ Public Class Listener
 
             directory = UtilityRibbonMenu.Directory
 
-            lunghezzaDirectory = directory.LastIndexOf("\")
+            lunghezzaDirectory = directory.LastIndexOf(IO.Path.DirectorySeparatorChar)
             gruppoScelto = directory.Substring(lunghezzaDirectory + 1, directory.Length - lunghezzaDirectory - 1)
 
             setAndOpenCN()
@@ -277,9 +277,9 @@ Public Class Listener
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "There are no words to train")
         Else
             Dim strBnfPath As String = Manage.BNFNamePath
-            Dim lunghezzaPath As Integer = strBnfPath.LastIndexOf("\")
+            Dim lunghezzaPath As Integer = strBnfPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
             strBnfPath = strBnfPath.Substring(0, lunghezzaPath)
-            strBnfPath = strBnfPath & "\Training.bnf"
+            strBnfPath = IO.Path.Combine(strBnfPath, "Training.bnf")
 
             If Not IO.File.Exists(strBnfPath) Then
                 If Write(strBnfPath) Then

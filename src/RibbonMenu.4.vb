@@ -785,4 +785,31 @@ Partial Public Class RibbonMenu
         MostraConDispositivi(mFormStoreSoundSamples, mFormIPDevStoSouSam)
     End Sub
 #End Region
+
+#Region "Training tab"
+    Private Sub ProManaBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProManaBut.Click
+        If Not mPrjOpened Then Exit Sub
+        mFormManage.Show()
+        mFormManage.BringToFront()
+    End Sub
+
+    Private Sub TServerBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TServerBut.Click
+        If Not mPrjOpened Then Exit Sub
+        mFormListener.LoadSummary()
+        mFormListener.Show()
+        mFormListener.BringToFront()
+    End Sub
+
+    ''' <summary>Start and Stop switch the training server on or off; each acts only in its direction.</summary>
+    Private Sub TStartStopBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TStartBut.Click, TStopBut.Click
+        If Not mPrjOpened Then Exit Sub
+        Dim inAscolto As Boolean = mFormListener.TnLink.sockSrv.State = Winsock_Orcas.WinsockStates.Listening
+        If inAscolto = (sender Is TStopBut) Then mFormListener.SSListenerServer(sender, e)
+    End Sub
+
+    Private Sub TSettingsBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSettingsBut.Click
+        TrainSettings.ShowDialog()
+        mFormListener.SetTnLinkPort()
+    End Sub
+#End Region
 End Class

@@ -1,5 +1,6 @@
 ''' <summary>
-''' The training server's settings: its local port.
+''' The training server's settings: its local port. Saved tells the caller whether the last showing
+''' of the dialog saved a port.
 ''' </summary>
 Public Class TrainSettings
     Inherits Form
@@ -15,7 +16,6 @@ Public Class TrainSettings
     End Property
 
     Private Shared mSaved As Boolean
-    ''' <summary>True when the last showing of the dialog saved a port.</summary>
     Public Shared Property Saved() As Boolean
         Get
             Return mSaved
@@ -24,4 +24,52 @@ Public Class TrainSettings
             mSaved = value
         End Set
     End Property
+
+    Friend WithEvents TxtLocPort As New TextBox
+    Friend WithEvents SaveBut As New VistaButtonTest.VistaButton
+    Friend WithEvents CancelBut As New VistaButtonTest.VistaButton
+
+    Public Sub New()
+        Text = "Training server"
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        StartPosition = FormStartPosition.CenterParent
+        MaximizeBox = False
+        MinimizeBox = False
+        ShowInTaskbar = False
+        BackColor = Color.LightSlateGray
+        ClientSize = New Size(300, 110)
+        Controls.Add(New Label With {.Text = "Local Port:", .Location = New Point(15, 20), .AutoSize = True, .ForeColor = Color.White})
+        TxtLocPort.SetBounds(110, 17, 100, 23)
+        Controls.Add(TxtLocPort)
+        Dim bottoni As VistaButtonTest.VistaButton() = {SaveBut, CancelBut}
+        For i As Integer = 0 To 1
+            bottoni(i).SetBounds(90 + i * 105, 60, 98, 35)
+            bottoni(i).ButtonText = If(i = 0, "Save", "Cancel")
+            bottoni(i).ButtonColor = Color.DimGray
+            bottoni(i).BaseColor = Color.DimGray
+            bottoni(i).GlowColor = Color.White
+            bottoni(i).CornerRadius = 3
+            Controls.Add(bottoni(i))
+        Next
+    End Sub
+
+    Private Sub TrainSettings_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Saved = False
+        TxtLocPort.Text = If(LocPort = 0, "", LocPort.ToString)
+    End Sub
+
+    Private Sub Save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveBut.Click
+        Dim porta As Integer
+        If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > 65535 Then
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Local Port: the format is incorrect.")
+            Exit Sub
+        End If
+        LocPort = porta
+        Saved = True
+        Close()
+    End Sub
+
+    Private Sub Cancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CancelBut.Click
+        Close()
+    End Sub
 End Class

@@ -102,16 +102,20 @@ Namespace ADODB
             mPos = 0
             Using cmd As New SqliteCommand(source, Me.ActiveConnection.Native)
                 Using reader As SqliteDataReader = cmd.ExecuteReader()
-                    For i As Integer = 0 To reader.FieldCount - 1
-                        mColumns.Add(reader.GetName(i))
-                    Next
-                    While reader.Read()
-                        Dim row(reader.FieldCount - 1) As Object
-                        reader.GetValues(row)
-                        mRows.Add(row)
-                    End While
+                    Fill(reader)
                 End Using
             End Using
+        End Sub
+
+        Friend Sub Fill(ByVal reader As SqliteDataReader)
+            For i As Integer = 0 To reader.FieldCount - 1
+                mColumns.Add(reader.GetName(i))
+            Next
+            While reader.Read()
+                Dim row(reader.FieldCount - 1) As Object
+                reader.GetValues(row)
+                mRows.Add(row)
+            End While
         End Sub
 
         Public ReadOnly Property EOF As Boolean
@@ -192,14 +196,19 @@ Namespace ADODB
             Return New Parameter(name, value)
         End Function
 
-        Public Sub Execute()
+        ''' <summary>Runs the statement; a query's rows come back as a Recordset.</summary>
+        Public Function Execute() As Recordset
             Using cmd As New SqliteCommand(CommandText, ActiveConnection.Native)
                 For Each p As Parameter In Parameters.All
                     cmd.Parameters.Add(New SqliteParameter() With {.Value = If(p.Value, DBNull.Value)})
                 Next
-                cmd.ExecuteNonQuery()
+                Using reader As SqliteDataReader = cmd.ExecuteReader()
+                    Dim rs As New Recordset With {.ActiveConnection = ActiveConnection}
+                    rs.Fill(reader)
+                    Return rs
+                End Using
             End Using
-        End Sub
+        End Function
     End Class
 
 End Namespace

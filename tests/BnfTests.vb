@@ -1,17 +1,5 @@
-Imports System.Threading
-
 ''' <summary>The BNF form: editing a project's grammars and compiling them through the LCF service.</summary>
 Public Class BnfTests
-
-    Private Shared mService As Thread
-
-    ''' <summary>Starts the stand-in LCF service once, on the address of the program's settings.</summary>
-    Private Shared Sub StartService()
-        If mService IsNot Nothing Then Return
-        mService = New Thread(Sub() LcfService.Main(New String() {"http://127.0.0.1:8731/"})) With {.IsBackground = True}
-        mService.Start()
-        Thread.Sleep(500)
-    End Sub
 
     Private Shared Function ShowBnf(ByVal menu As RibbonMenu) As BNF
         menu.ManagerTab.Panels.First(Function(p) p.Text = "BNF").Items(0).PerformClick()
@@ -26,7 +14,7 @@ Public Class BnfTests
 
     <Fact>
     Public Sub CompilingAGrammarWritesTheLcfTheServiceAnswers()
-        StartService()
+        Ui.StartLcfService()
         Dim ini As String = Ui.CopyOfDefaults("LcfPlant")
         Dim lcf As String = Path.Combine(Path.GetDirectoryName(ini), "default_eng.lcf")
         Ui.Run(Sub(menu)
@@ -43,7 +31,7 @@ Public Class BnfTests
 
     <Fact>
     Public Sub AGrammarTheServiceRefusesIsReportedAndWritesNothing()
-        StartService()
+        Ui.StartLcfService()
         Dim ini As String = Ui.CopyOfDefaults("FaultPlant")
         Dim folder As String = Path.GetDirectoryName(ini)
         File.WriteAllText(Path.Combine(folder, "broken.bnf"), "!start <nothing>;")

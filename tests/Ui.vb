@@ -139,6 +139,16 @@ Public Module Ui
         Next
     End Sub
 
+    Private mLcfService As Thread
+
+    ''' <summary>Starts the stand-in LCF service once, on the address of the program's settings.</summary>
+    Public Sub StartLcfService()
+        If mLcfService IsNot Nothing Then Return
+        mLcfService = New Thread(Sub() LcfService.Main(New String() {"http://127.0.0.1:8731/"})) With {.IsBackground = True}
+        mLcfService.Start()
+        Thread.Sleep(500)
+    End Sub
+
     Public Function FormOf(Of T As Form)() As T
         Return RibbonMenu.Forms.OfType(Of T)().First()
     End Function

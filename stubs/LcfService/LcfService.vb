@@ -47,7 +47,7 @@ Public Module LcfService
     End Sub
 
     ''' <summary>
-    ''' Compiles a grammar of the shape "#BNF...", "!grammar name;", "!language ...;", "!start &lt;rule&gt;;"
+    ''' Compiles a grammar of the shape "#BNF...", "!grammar name;", "!language ...;", "!start &lt;rule&gt; ...;"
     ''' and rules "&lt;name&gt;: words | &lt;rule&gt; ...;". Fails on a missing header or start, on a
     ''' malformed statement and on a rule used but not defined.
     ''' </summary>
@@ -57,12 +57,12 @@ Public Module LcfService
         Dim statements As String() = String.Join(" ", lines.Where(Function(l) Not l.TrimStart().StartsWith("#BNF"))).Split(";"c).
             Select(Function(s) s.Trim()).Where(Function(s) s <> "").ToArray()
         Dim header As New List(Of String)
-        Dim start As String = Nothing
+        Dim start As String() = Nothing
         Dim rules As New List(Of KeyValuePair(Of String, String))
         For Each st As String In statements
-            Dim m As Match = Regex.Match(st, "^!start\s+<([^<>\s]+)>$")
+            Dim m As Match = Regex.Match(st, "^!start((\s+<[^<>\s]+>)+)$")
             If m.Success Then
-                start = m.Groups(1).Value
+                start = m.Groups(1).Value.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(r) r.Trim("<"c, ">"c)).ToArray()
             ElseIf st.StartsWith("!") Then
                 header.Add(st)
             Else
@@ -84,7 +84,7 @@ Public Module LcfService
         For Each h As String In header
             output.Append(h).Append(vbLf)
         Next
-        output.Append("start=").Append(index(start)).Append(vbLf)
+        output.Append("start=").Append(String.Join(" ", start.Select(Function(r) index(r)))).Append(vbLf)
         Dim compiled As New StringBuilder()
         For i As Integer = 0 To rules.Count - 1
             Dim alternatives As String() = rules(i).Value.Split("|"c).Select(Function(a) String.Join(" ",
