@@ -812,4 +812,71 @@ Partial Public Class RibbonMenu
         mFormListener.SetTnLinkPort()
     End Sub
 #End Region
+
+#Region "Interface tab"
+    ''' <summary>The interface server form of the protocol of SerSettings.</summary>
+    Private Function ServerAttivo() As Server
+        If SerSettings.Protocollo = 2 Then Return mFormServerHTTP
+        If SerSettings.Protocollo = 3 Then Return mFormServerRDP
+        Return mFormServer
+    End Function
+
+    Private Sub IServerBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles IServerBut.Click
+        ServerAttivo().setINI(Configurazione.Instance)
+        ServerAttivo().Show()
+        ServerAttivo().BringToFront()
+    End Sub
+
+    Private Sub IStartBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles IStartBut.Click
+        IServerBut_Click(sender, e)
+        ServerAttivo().Avvia()
+    End Sub
+
+    Private Sub IStopBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles IStopBut.Click
+        ServerAttivo().Ferma()
+    End Sub
+
+    ''' <summary>After the settings are saved, the servers stop and the form of the chosen protocol shows.</summary>
+    Private Sub ISettingsBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ISettingsBut.Click
+        SerSettings.ShowDialog()
+        If Not SerSettings.Saved Then Exit Sub
+        For Each s As Server In {mFormServer, mFormServerHTTP, mFormServerRDP}
+            s.Ferma()
+        Next
+        IServerBut_Click(sender, e)
+    End Sub
+
+    ''' <summary>Starts the system's telnet, in a terminal window, on the interface server of this machine.</summary>
+    Private Sub RunTelBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RunTelBut.Click
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xterm", "-T telnet -e telnet 127.0.0.1 " & SerSettings.LocPort)
+            Else
+                Process.Start("telnet", "127.0.0.1 " & SerSettings.LocPort)
+            End If
+        Catch ex As Exception
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Unable to start telnet. " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>Starts the vo-CE PC program picked by the user with the open project's vo-CE.ini, then telnet.</summary>
+    Private Sub MasksBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MasksBut.Click
+        If Not mPrjOpened Then Exit Sub
+        OpenProject.OpenType = OpenProject.TipoApertura.ExeFile
+        OpenProject.ShowDialog()
+        If OpenProject.OutDir = "" Then Exit Sub
+        Dim ini As String = """" & IO.Path.Combine(UtilityRibbonMenu.Directory, "vo-CE.ini") & """"
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("mono", """" & OpenProject.OutDir & """ " & ini)
+            Else
+                Process.Start(OpenProject.OutDir, ini)
+            End If
+        Catch ex As Exception
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Unable to start " & OpenProject.OutDir & ". " & ex.Message)
+            Exit Sub
+        End Try
+        RunTelBut_Click(sender, e)
+    End Sub
+#End Region
 End Class

@@ -1,13 +1,136 @@
+Imports Winsock_Orcas
+
 ''' <summary>
-''' The interface server form shown on the Interface tab.
+''' The interface server over TCP/IP: it listens on SerSettings' local port for a device (or a telnet
+''' client), lists each line the device sends as a row of Servalues, and sends the text the user
+''' types wrapped in the project's start and stop tags.
 ''' </summary>
 Public Class Server
     Inherits FormBase
 
-    Private mConfigurazione As Configurazione
+    Protected mConfigurazione As Configurazione
+    Friend WithEvents sockServer As New Winsock
+    Friend WithEvents sockClient As New Winsock
+    Friend ReadOnly StatusLbl As New Label
+    Friend WithEvents SendTxt As New TextBox
+    Friend WithEvents SendBut As New VistaButtonTest.VistaButton
+    Friend ReadOnly pannello As New Panel
+    Friend ReadOnly Righe As New List(Of Servalues)
+    Private mRicevuto As String = ""
+
+    Public Sub New()
+        FormBorderStyle = FormBorderStyle.None
+        BackColor = Color.LightSlateGray
+        ClientSize = New Size(793, 433)
+        sockServer.LegacySupport = True
+        sockClient.LegacySupport = True
+        StatusLbl.SetBounds(20, 15, 700, 22)
+        StatusLbl.ForeColor = Color.White
+        StatusLbl.Font = New Font("Calibri", 11.25!, FontStyle.Bold)
+        StatusLbl.Text = "Stopped"
+        pannello.SetBounds(20, 45, 750, 310)
+        pannello.BackColor = Color.SlateGray
+        pannello.BorderStyle = BorderStyle.FixedSingle
+        pannello.AutoScroll = True
+        SendTxt.SetBounds(20, 370, 600, 23)
+        SendBut.SetBounds(630, 362, 98, 40)
+        SendBut.ButtonText = "Send"
+        SendBut.ButtonColor = Color.DimGray
+        SendBut.BaseColor = Color.DimGray
+        SendBut.GlowColor = Color.White
+        SendBut.CornerRadius = 3
+        Controls.AddRange(New Control() {StatusLbl, pannello, SendTxt, SendBut})
+    End Sub
 
     ''' <summary>Hands the form the project configuration, for its start and stop tags.</summary>
     Public Sub setINI(ByVal conf As Configurazione)
         mConfigurazione = conf
+    End Sub
+
+    Protected Overridable ReadOnly Property Nome() As String
+        Get
+            Return "TCP/IP"
+        End Get
+    End Property
+
+    Public Overridable Sub Avvia()
+        Try
+            sockClient.Close()
+            sockServer.LocalPort = SerSettings.LocPort
+            sockServer.Listen()
+            StatusLbl.Text = Nome & " server listening on port " & SerSettings.LocPort
+        Catch ex As Exception
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Unable to start server. " & ex.Message)
+        End Try
+    End Sub
+
+    Public Overridable Sub Ferma()
+        sockClient.Close()
+        sockServer.Close()
+        StatusLbl.Text = "Stopped"
+    End Sub
+
+    ''' <summary>The text wrapped in the start and stop tags of the configuration handed in.</summary>
+    Protected Function TestoConTag(ByVal testo As String) As String
+        If mConfigurazione Is Nothing OrElse mConfigurazione.GetItem("STARTSPEAK") Is Nothing Then
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Open a project: its vo-CE.ini gives the start and stop tags.")
+            Return Nothing
+        End If
+        Return Utility.DecodificaTag(mConfigurazione.GetItem("STARTSPEAK").Valore) & testo & Utility.DecodificaTag(mConfigurazione.GetItem("STOPSPEAK").Valore)
+    End Function
+
+    ''' <summary>Lists a command received: its text, with the value (its codes) and info (its time) icons.</summary>
+    Protected Sub AggiungiRiga(ByVal testo As String)
+        Dim riga As New Servalues
+        Dim y As Integer = 5 + 22 * Righe.Count
+        riga.Command.SetBounds(60, y, 660, 20)
+        riga.Command.Text = testo
+        riga.Command.ForeColor = Color.WhiteSmoke
+        riga.IcoValue.SetBounds(10, y, 18, 18)
+        riga.IcoInfo.SetBounds(32, y, 18, 18)
+        Dim tt As New ToolTip()
+        tt.SetToolTip(riga.IcoValue, String.Join(" ", testo.Select(Function(c) AscW(c).ToString("000"))))
+        tt.SetToolTip(riga.IcoInfo, "Received at " & Now.ToString("HH:mm:ss"))
+        pannello.Controls.AddRange(New Control() {riga.IcoValue, riga.IcoInfo, riga.Command})
+        Righe.Add(riga)
+        pannello.ScrollControlIntoView(riga.Command)
+    End Sub
+
+    Private Sub sockServer_ConnectionRequest(ByVal sender As Object, ByVal e As WinsockConnectionRequestEventArgs) Handles sockServer.ConnectionRequest
+        mRicevuto = ""
+        sockClient.Accept(e.Client)
+    End Sub
+
+    Private Sub sockClient_Connected(ByVal sender As Object, ByVal e As WinsockConnectedEventArgs) Handles sockClient.Connected
+        StatusLbl.Text = Nome & " server on port " & SerSettings.LocPort & ": device " & sockClient.RemoteHost & " connected"
+    End Sub
+
+    Private Sub sockClient_Disconnected(ByVal sender As Object, ByVal e As EventArgs) Handles sockClient.Disconnected
+        StatusLbl.Text = Nome & " server listening on port " & SerSettings.LocPort
+    End Sub
+
+    Private Sub sockClient_DataArrival(ByVal sender As Object, ByVal e As WinsockDataArrivalEventArgs) Handles sockClient.DataArrival
+        mRicevuto &= System.Text.Encoding.GetEncoding(28591).GetString(CType(sockClient.Get(), Byte()))
+        Dim fine As Integer = mRicevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
+        While fine >= 0
+            Dim riga As String = mRicevuto.Substring(0, fine)
+            mRicevuto = mRicevuto.Substring(fine + 1)
+            If riga <> "" Then AggiungiRiga(riga)
+            fine = mRicevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
+        End While
+    End Sub
+
+    Protected Overridable Sub Invia(ByVal testo As String)
+        If sockClient.State <> WinsockStates.Connected Then
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "No device connected.")
+            Exit Sub
+        End If
+        sockClient.Send(testo & vbCrLf)
+    End Sub
+
+    Private Sub SendBut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SendBut.Click
+        If SendTxt.Text = "" Then Exit Sub
+        Dim testo As String = TestoConTag(SendTxt.Text)
+        If testo IsNot Nothing Then Invia(testo)
     End Sub
 End Class

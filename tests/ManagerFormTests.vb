@@ -12,7 +12,7 @@ Public Class ManagerFormTests
                    Ui.DropFile(menu, ini)
                    RibbonMenu.FormMainSetup.TextBatterylevel.Text = "30"
                    Ui.FormOf(Of Grammar)().TextConfidence.Text = "70"
-                   Ui.FormOf(Of Network)().Controls("PORT").Text = "2323"
+                   Ui.FormOf(Of Network)().Controls("PORT").Text = "2424"
                    Ui.FormOf(Of Language)().TextVocestarted.Text = "Ready"
                    Ui.FormOf(Of LanguageUser)().TextRepeatstr.Text = "again"
                    Ui.FormOf(Of LanguageTrain)().TextTrainingendword.Text = "STOP"
@@ -29,7 +29,7 @@ Public Class ManagerFormTests
                End Sub)
         Assert.Equal("30", Ui.IniValue(ini, "BATTERYLEVEL"))
         Assert.Equal("70", Ui.IniValue(ini, "CONFIDENCE"))
-        Assert.Equal("2323", Ui.IniValue(ini, "PORT"))
+        Assert.Equal("2424", Ui.IniValue(ini, "PORT"))
         Assert.Equal("Ready", Ui.IniValue(ini, "VOCESTARTED"))
         Assert.Equal("again", Ui.IniValue(ini, "REPEATSTR"))
         Assert.Equal("STOP", Ui.IniValue(ini, "TRAININGENDWORD"))

@@ -10,6 +10,8 @@ Public Module Ui
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of String)
     Private ReadOnly Handlers As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    ''' <summary>The dialogs answered while they stay shown; a dialog shown again is answered again.</summary>
+    Private ReadOnly Answered As New HashSet(Of Form)
 
     Public ReadOnly Property Documents As String
         Get
@@ -26,6 +28,7 @@ Public Module Ui
         Messages.Clear()
         Answers.Clear()
         Handlers.Clear()
+        Answered.Clear()
         ' The project configuration is shared by the whole process, as when the program runs once.
         Configurazione.Instance.Items.Clear()
         Configurazione.Instance.ItemsOrig.Clear()
@@ -172,11 +175,22 @@ Public Module Ui
         End While
     End Sub
 
+    Private Sub Answer(ByVal f As Form)
+        Answered.Add(f)
+        Dim hidden As EventHandler = Nothing
+        hidden = Sub()
+                     If f.Visible Then Return
+                     Answered.Remove(f)
+                     RemoveHandler f.VisibleChanged, hidden
+                 End Sub
+        AddHandler f.VisibleChanged, hidden
+    End Sub
+
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.IsDisposed OrElse Not f.Visible OrElse f.Tag Is "answered" Then Continue For
+            If f.IsDisposed OrElse Not f.Visible OrElse Answered.Contains(f) Then Continue For
             If TypeOf f Is NorderenMsgBox Then
-                f.Tag = "answered"
+                Answer(f)
                 Messages.Add(f.Controls("lblMessage").Text)
                 Dim button As Button = CType(f.Controls.Find(If(Answers.Count > 0, Answers.Dequeue(), "OK"), True)(0), Button)
                 f.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
@@ -184,7 +198,7 @@ Public Module Ui
             End If
             For i As Integer = 0 To Handlers.Count - 1
                 If Handlers(i).Key Is f.GetType() Then
-                    f.Tag = "answered"
+                    Answer(f)
                     Dim h As Action(Of Form) = Handlers(i).Value
                     Handlers.RemoveAt(i)
                     ' Run after this tick, so that the message boxes the handler opens are answered.
