@@ -13,6 +13,7 @@ Public MustInherit Class FormInvio
 
     Protected Sub New(ByVal tipo As TipoForm)
         mTipoForm = tipo
+        SuspendLayout()
         FormBorderStyle = FormBorderStyle.None
         BackColor = Color.LightSlateGray
         ClientSize = New Size(793, 433)
@@ -23,6 +24,14 @@ Public MustInherit Class FormInvio
         StatusBox.ForeColor = Color.White
         Controls.Add(etichetta)
         Controls.Add(StatusBox)
+    End Sub
+
+    ''' <summary>Ends the layout the constructors began: the form scales with the font, as the
+    ''' designer's forms beside it in the panel do.</summary>
+    Protected Sub FineLayout()
+        AutoScaleDimensions = New SizeF(6.0!, 13.0!)
+        AutoScaleMode = AutoScaleMode.Font
+        ResumeLayout(False)
     End Sub
 
     ''' <summary>

@@ -48,6 +48,7 @@ Public Class Manage
     Private ReadOnly GroupLbl As New Label
 
     Public Sub New()
+        SuspendLayout()
         FormBorderStyle = FormBorderStyle.None
         BackColor = Color.LightSlateGray
         ClientSize = New Size(793, 433)
@@ -75,6 +76,10 @@ Public Class Manage
         Etichetta("Training history", 400, 245)
         HistoryList.SetBounds(400, 265, 370, 150)
         Controls.AddRange(New Control() {GroupLbl, GrammarCombo, IterationsTxt, WordsList, UsersList, UserTxt, ProfileTxt, HistoryList})
+        ' Scaled with the font as the designer's forms beside it in the panel are.
+        AutoScaleDimensions = New SizeF(6.0!, 13.0!)
+        AutoScaleMode = AutoScaleMode.Font
+        ResumeLayout(False)
     End Sub
 
     Private Sub Etichetta(ByVal testo As String, ByVal x As Integer, ByVal y As Integer)

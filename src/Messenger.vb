@@ -22,6 +22,7 @@ Public Class Messenger
         SendBut.GlowColor = Color.White
         SendBut.CornerRadius = 3
         Controls.AddRange(New Control() {etichetta, MessageTxt, SendBut})
+        FineLayout()
     End Sub
 
     Private Sub SendBut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SendBut.Click

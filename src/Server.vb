@@ -19,6 +19,7 @@ Public Class Server
     Private mRicevuto As String = ""
 
     Public Sub New()
+        SuspendLayout()
         FormBorderStyle = FormBorderStyle.None
         BackColor = Color.LightSlateGray
         ClientSize = New Size(793, 433)
@@ -40,6 +41,10 @@ Public Class Server
         SendBut.GlowColor = Color.White
         SendBut.CornerRadius = 3
         Controls.AddRange(New Control() {StatusLbl, pannello, SendTxt, SendBut})
+        ' Scaled with the font as the designer's forms beside it in the panel are.
+        AutoScaleDimensions = New SizeF(6.0!, 13.0!)
+        AutoScaleMode = AutoScaleMode.Font
+        ResumeLayout(False)
     End Sub
 
     ''' <summary>Hands the form the project configuration, for its start and stop tags.</summary>

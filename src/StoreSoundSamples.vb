@@ -36,6 +36,7 @@ Public Class StoreSoundSamples
             bottoni(i).CornerRadius = 3
         Next
         Controls.AddRange(New Control() {etichetta, SampleTxt, SelectBut, SendBut})
+        FineLayout()
     End Sub
 
     Private Sub SelectBut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectBut.Click
