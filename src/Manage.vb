@@ -88,12 +88,7 @@ Public Class Manage
     End Sub
 
     Private Sub Bottone(ByVal b As VistaButtonTest.VistaButton, ByVal testo As String, ByVal x As Integer, ByVal y As Integer)
-        b.SetBounds(x, y, 98, 40)
-        b.ButtonText = testo
-        b.ButtonColor = Color.DimGray
-        b.BaseColor = Color.DimGray
-        b.GlowColor = Color.White
-        b.CornerRadius = 3
+        Bottoni.Stile(b, testo, x, y, 40)
         Controls.Add(b)
     End Sub
 

@@ -15,12 +15,7 @@ Public Class Messenger
         MessageTxt.SetBounds(450, 42, 320, 110)
         MessageTxt.Multiline = True
         MessageTxt.Font = New Font("Calibri", 11.25!)
-        SendBut.SetBounds(450, 165, 98, 40)
-        SendBut.ButtonText = "Send"
-        SendBut.ButtonColor = Color.DimGray
-        SendBut.BaseColor = Color.DimGray
-        SendBut.GlowColor = Color.White
-        SendBut.CornerRadius = 3
+        Bottoni.Stile(SendBut, "Send", 450, 165, 40)
         Controls.AddRange(New Control() {etichetta, MessageTxt, SendBut})
         FineLayout()
     End Sub

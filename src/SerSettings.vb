@@ -56,16 +56,9 @@ Public Class SerSettings
         Controls.Add(New Label With {.Text = "Local Port:", .Location = New Point(15, 55), .AutoSize = True, .ForeColor = Color.White})
         TxtLocPort.SetBounds(110, 52, 100, 23)
         Controls.AddRange(New Control() {ProtocolCombo, TxtLocPort})
-        Dim bottoni As VistaButtonTest.VistaButton() = {SaveBut, CancelBut}
-        For i As Integer = 0 To 1
-            bottoni(i).SetBounds(90 + i * 105, 92, 98, 35)
-            bottoni(i).ButtonText = If(i = 0, "Save", "Cancel")
-            bottoni(i).ButtonColor = Color.DimGray
-            bottoni(i).BaseColor = Color.DimGray
-            bottoni(i).GlowColor = Color.White
-            bottoni(i).CornerRadius = 3
-            Controls.Add(bottoni(i))
-        Next
+        Bottoni.Stile(SaveBut, "Save", 90, 92, 35)
+        Bottoni.Stile(CancelBut, "Cancel", 195, 92, 35)
+        Controls.AddRange(New Control() {SaveBut, CancelBut})
     End Sub
 
     Private Sub SerSettings_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load

@@ -34,12 +34,7 @@ Public Class Server
         pannello.BorderStyle = BorderStyle.FixedSingle
         pannello.AutoScroll = True
         SendTxt.SetBounds(20, 370, 600, 23)
-        SendBut.SetBounds(630, 362, 98, 40)
-        SendBut.ButtonText = "Send"
-        SendBut.ButtonColor = Color.DimGray
-        SendBut.BaseColor = Color.DimGray
-        SendBut.GlowColor = Color.White
-        SendBut.CornerRadius = 3
+        Bottoni.Stile(SendBut, "Send", 630, 362, 40)
         Controls.AddRange(New Control() {StatusLbl, pannello, SendTxt, SendBut})
         ' Scaled with the font as the designer's forms beside it in the panel are.
         AutoScaleDimensions = New SizeF(6.0!, 13.0!)

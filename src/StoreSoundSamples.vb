@@ -26,15 +26,8 @@ Public Class StoreSoundSamples
                                          .Font = New Font("Calibri", 11.25!, FontStyle.Bold)}
         SampleTxt.SetBounds(450, 42, 320, 23)
         SampleTxt.ReadOnly = True
-        Dim bottoni As VistaButtonTest.VistaButton() = {SelectBut, SendBut}
-        For i As Integer = 0 To 1
-            bottoni(i).SetBounds(450 + i * 110, 80, 98, 40)
-            bottoni(i).ButtonText = If(i = 0, "Select", "Send")
-            bottoni(i).ButtonColor = Color.DimGray
-            bottoni(i).BaseColor = Color.DimGray
-            bottoni(i).GlowColor = Color.White
-            bottoni(i).CornerRadius = 3
-        Next
+        Bottoni.Stile(SelectBut, "Select", 450, 80, 40)
+        Bottoni.Stile(SendBut, "Send", 560, 80, 40)
         Controls.AddRange(New Control() {etichetta, SampleTxt, SelectBut, SendBut})
         FineLayout()
     End Sub

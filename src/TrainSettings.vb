@@ -41,16 +41,9 @@ Public Class TrainSettings
         Controls.Add(New Label With {.Text = "Local Port:", .Location = New Point(15, 20), .AutoSize = True, .ForeColor = Color.White})
         TxtLocPort.SetBounds(110, 17, 100, 23)
         Controls.Add(TxtLocPort)
-        Dim bottoni As VistaButtonTest.VistaButton() = {SaveBut, CancelBut}
-        For i As Integer = 0 To 1
-            bottoni(i).SetBounds(90 + i * 105, 60, 98, 35)
-            bottoni(i).ButtonText = If(i = 0, "Save", "Cancel")
-            bottoni(i).ButtonColor = Color.DimGray
-            bottoni(i).BaseColor = Color.DimGray
-            bottoni(i).GlowColor = Color.White
-            bottoni(i).CornerRadius = 3
-            Controls.Add(bottoni(i))
-        Next
+        Bottoni.Stile(SaveBut, "Save", 90, 60, 35)
+        Bottoni.Stile(CancelBut, "Cancel", 195, 60, 35)
+        Controls.AddRange(New Control() {SaveBut, CancelBut})
     End Sub
 
     Private Sub TrainSettings_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load

@@ -4,14 +4,6 @@ Imports System.Net.Sockets
 ''' <summary>The Interface tab: the interface server by protocol, its settings, Run Telnet and vo-CE PC.</summary>
 Public Class InterfaceTests
 
-    Private Shared Function FreePort() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-        Return port
-    End Function
-
     ''' <summary>Chooses a protocol and a port in SerSettings, as the user does; port 0 is refused, then 8090 saved.</summary>
     Private Shared Sub Settings(ByVal menu As RibbonMenu, ByVal protocol As Integer, ByVal port As String)
         Ui.OnDialog(Of SerSettings)(Sub(f)
@@ -58,7 +50,7 @@ Public Class InterfaceTests
 
     <Fact>
     Public Sub TheServerListsTheDevicesLinesSendsTheTextInTheTagsAndStopFreesThePort()
-        Dim port As Integer = FreePort()
+        Dim port As Integer = Ui.FreePort()
         Ui.Run(Sub(menu)
                    Ui.DropFile(menu, Ui.CopyOfDefaults("ServerPlant"))
                    Settings(menu, 1, port.ToString())
@@ -84,7 +76,7 @@ Public Class InterfaceTests
 
     <Fact>
     Public Sub TheHttpServerListsAndAnswersAGetAndAPost()
-        Dim port As Integer = FreePort()
+        Dim port As Integer = Ui.FreePort()
         Ui.Run(Sub(menu)
                    Ui.DropFile(menu, Ui.CopyOfDefaults("HttpPlant"))
                    Try
@@ -115,7 +107,7 @@ Public Class InterfaceTests
     <Fact>
     Public Sub RunVoCEPcStartsItWithTheProjectIniAndItTalksToTheServer()
         Dim ini As String = Ui.CopyOfDefaults("PcPlant")
-        Dim port As Integer = FreePort()
+        Dim port As Integer = Ui.FreePort()
         File.WriteAllText(ini, File.ReadAllText(ini).Replace("PORT=2323", "PORT=" & port))
         Ui.Run(Sub(menu)
                    Ui.DropFile(menu, ini)
@@ -135,7 +127,7 @@ Public Class InterfaceTests
 
     <Fact>
     Public Sub RunTelnetConnectsTheSystemsTelnetToTheRunningServer()
-        Dim port As Integer = FreePort()
+        Dim port As Integer = Ui.FreePort()
         Ui.Run(Sub(menu)
                    Settings(menu, 1, port.ToString())
                    menu.IStartBut.PerformClick()

@@ -33,14 +33,6 @@ Public Class LogTests
         menu.LSettingsBut.PerformClick()
     End Sub
 
-    Private Shared Function FreePort() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-        Return port
-    End Function
-
     <Fact>
     Public Sub OpenLogListsTheRecordsWithTypeTimeAndText()
         Dim log As String = SampleLog()
@@ -90,7 +82,7 @@ Public Class LogTests
             Ui.Run(Sub(menu)
                        menu.ribbon.ActivateNextTab()
                        menu.ribbon.ActivateNextTab()
-                       Settings(menu, FreePort(), CType(device.LocalEndpoint, IPEndPoint).Port)
+                       Settings(menu, Ui.FreePort(), CType(device.LocalEndpoint, IPEndPoint).Port)
                        menu.OnLineBut.PerformClick()
                        Dim peer As TcpClient = Nothing
                        Ui.WaitFor(Function() device.Pending(), "the connection to the device")
@@ -116,7 +108,7 @@ Public Class LogTests
 
     <Fact>
     Public Sub PlaySendsTheSelectedServerLineAndReplyPlaysTheNextOnEachMessage()
-        Dim port As Integer = FreePort()
+        Dim port As Integer = Ui.FreePort()
         Ui.Run(Sub(menu)
                    Ui.DropFile(menu, SampleLog())
                    ' Saved settings start the simulation server on the local port; Simulation stops it

@@ -46,10 +46,7 @@ Public Class TrainingTests
 
     <Fact>
     Public Sub TheListenerAsksForTheLogonSendsTheTrainingDataAndRecordsTheHistory()
-        Dim free As New TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
+        Dim port As Integer = Ui.FreePort()
         Ui.Run(Sub(menu)
                    Ui.DropFile(menu, Ui.CopyOfDefaults("ListenPlant"))
                    Dim manage As Manage = MakeGroup(menu)

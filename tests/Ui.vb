@@ -152,6 +152,15 @@ Public Module Ui
         Thread.Sleep(500)
     End Sub
 
+    ''' <summary>A port of this machine that nothing listens on.</summary>
+    Public Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Return port
+    End Function
+
     Public Function FormOf(Of T As Form)() As T
         Return RibbonMenu.Forms.OfType(Of T)().First()
     End Function
