@@ -89,5 +89,11 @@ Public Class TrainingTests
                End Sub)
         Assert.Contains("<enter>: enter;", File.ReadAllLines(Path.Combine(folder, "Training.bnf")))
         Assert.Contains("rule 0 enter: enter", File.ReadAllText(Path.Combine(folder, "Training.lcf")))
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(Ui.Documents, "vo-CE Tools", "database", "vo-CEdb.mdb"))
+            cn.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand("SELECT BNFtrain || '|' || LCFtrain FROM [GROUP] WHERE GROUPID = 'FilesPlant'", cn)
+                Assert.Equal("Training.bnf|Training.lcf", cmd.ExecuteScalar())
+            End Using
+        End Using
     End Sub
 End Class
