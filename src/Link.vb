@@ -68,13 +68,8 @@ Public Class Link
     End Sub
 
     Private Sub sockCli_DataArrival(ByVal sender As Object, ByVal e As WinsockDataArrivalEventArgs) Handles sockCli.DataArrival
-        mRicevuto &= System.Text.Encoding.GetEncoding(28591).GetString(CType(sockCli.Get(), Byte()))
-        Dim fine As Integer = mRicevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
-        While fine >= 0
-            Dim riga As String = mRicevuto.Substring(0, fine)
-            mRicevuto = mRicevuto.Substring(fine + 1)
-            If riga <> "" Then RaiseEvent OnProcessAnswer(riga)
-            fine = mRicevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
-        End While
+        For Each riga As String In Utility.RigheRicevute(mRicevuto, CType(sockCli.Get(), Byte()))
+            RaiseEvent OnProcessAnswer(riga)
+        Next
     End Sub
 End Class

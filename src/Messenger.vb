@@ -25,7 +25,7 @@ Public Class Messenger
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Write the message to send.")
             Exit Sub
         End If
-        Invia(RibbonMenu.FormIPDevMes, Utility.TestoDaPronunciare(MessageTxt.Text))
+        Invia(RibbonMenu.FormIPDevMes, Utility.TestoDaPronunciare(Configurazione.Instance, MessageTxt.Text))
     End Sub
 
     Private Sub SendBut_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles SendBut.KeyDown

@@ -3,7 +3,7 @@
 ''' tells the caller whether the last showing of the dialog saved them.
 ''' </summary>
 Public Class SerSettings
-    Inherits Form
+    Inherits DialogoPorta
 
     Private Shared mProtocollo As Integer = 1
     Public Shared Property Protocollo() As Integer
@@ -36,29 +36,14 @@ Public Class SerSettings
     End Property
 
     Friend WithEvents ProtocolCombo As New ComboBox
-    Friend WithEvents TxtLocPort As New TextBox
-    Friend WithEvents SaveBut As New VistaButtonTest.VistaButton
-    Friend WithEvents CancelBut As New VistaButtonTest.VistaButton
 
     Public Sub New()
-        Text = "Interface server"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        BackColor = Color.LightSlateGray
-        ClientSize = New Size(300, 140)
+        MyBase.New("Interface server", 52)
         Controls.Add(New Label With {.Text = "Protocol:", .Location = New Point(15, 20), .AutoSize = True, .ForeColor = Color.White})
         ProtocolCombo.SetBounds(110, 17, 150, 23)
         ProtocolCombo.DropDownStyle = ComboBoxStyle.DropDownList
         ProtocolCombo.Items.AddRange(New Object() {"TCP/IP", "HTTP", "RDP"})
-        Controls.Add(New Label With {.Text = "Local Port:", .Location = New Point(15, 55), .AutoSize = True, .ForeColor = Color.White})
-        TxtLocPort.SetBounds(110, 52, 100, 23)
-        Controls.AddRange(New Control() {ProtocolCombo, TxtLocPort})
-        Bottoni.Stile(SaveBut, "Save", 90, 92, 35)
-        Bottoni.Stile(CancelBut, "Cancel", 195, 92, 35)
-        Controls.AddRange(New Control() {SaveBut, CancelBut})
+        Controls.Add(ProtocolCombo)
     End Sub
 
     Private Sub SerSettings_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -67,19 +52,9 @@ Public Class SerSettings
         TxtLocPort.Text = LocPort.ToString
     End Sub
 
-    Private Sub Save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveBut.Click
-        Dim porta As Integer
-        If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > 65535 Then
-            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Local Port: the format is incorrect.")
-            Exit Sub
-        End If
+    Protected Overrides Sub Salva(ByVal porta As Integer)
         Protocollo = ProtocolCombo.SelectedIndex + 1
         LocPort = porta
         Saved = True
-        Close()
-    End Sub
-
-    Private Sub Cancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CancelBut.Click
-        Close()
     End Sub
 End Class

@@ -76,7 +76,7 @@ Public Class Server
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Open a project: its vo-CE.ini gives the start and stop tags.")
             Return Nothing
         End If
-        Return Utility.DecodificaTag(mConfigurazione.GetItem("STARTSPEAK").Valore) & testo & Utility.DecodificaTag(mConfigurazione.GetItem("STOPSPEAK").Valore)
+        Return Utility.TestoDaPronunciare(mConfigurazione, testo)
     End Function
 
     ''' <summary>Lists a command received: its text, with the value (its codes) and info (its time) icons.</summary>
@@ -110,14 +110,9 @@ Public Class Server
     End Sub
 
     Private Sub sockClient_DataArrival(ByVal sender As Object, ByVal e As WinsockDataArrivalEventArgs) Handles sockClient.DataArrival
-        mRicevuto &= System.Text.Encoding.GetEncoding(28591).GetString(CType(sockClient.Get(), Byte()))
-        Dim fine As Integer = mRicevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
-        While fine >= 0
-            Dim riga As String = mRicevuto.Substring(0, fine)
-            mRicevuto = mRicevuto.Substring(fine + 1)
-            If riga <> "" Then AggiungiRiga(riga)
-            fine = mRicevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
-        End While
+        For Each riga As String In Utility.RigheRicevute(mRicevuto, CType(sockClient.Get(), Byte()))
+            AggiungiRiga(riga)
+        Next
     End Sub
 
     Protected Overridable Sub Invia(ByVal testo As String)

@@ -362,8 +362,24 @@ Public Class Utility
         Return testo
     End Function
 
-    ''' <summary>The text wrapped in the open project's start and stop tags, so the device speaks it.</summary>
-    Public Shared Function TestoDaPronunciare(ByVal testo As String) As String
-        Return DecodificaTag(Configurazione.Instance.GetItem("STARTSPEAK").Valore) & testo & DecodificaTag(Configurazione.Instance.GetItem("STOPSPEAK").Valore)
+    ''' <summary>The text wrapped in a project's start and stop tags, so the device speaks it.</summary>
+    Public Shared Function TestoDaPronunciare(ByVal conf As Configurazione, ByVal testo As String) As String
+        Return DecodificaTag(conf.GetItem("STARTSPEAK").Valore) & testo & DecodificaTag(conf.GetItem("STOPSPEAK").Valore)
+    End Function
+
+    ''' <summary>
+    ''' Adds the bytes a device sent (one character a byte) to what came before, and returns the
+    ''' complete lines, ended by CR or LF, leaving the rest in ricevuto. Empty lines are skipped.
+    ''' </summary>
+    Public Shared Function RigheRicevute(ByRef ricevuto As String, ByVal dati As Byte()) As List(Of String)
+        Dim righe As New List(Of String)
+        ricevuto &= System.Text.Encoding.GetEncoding(28591).GetString(dati)
+        Dim fine As Integer = ricevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
+        While fine >= 0
+            If fine > 0 Then righe.Add(ricevuto.Substring(0, fine))
+            ricevuto = ricevuto.Substring(fine + 1)
+            fine = ricevuto.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf})
+        End While
+        Return righe
     End Function
 End Class
