@@ -3,7 +3,7 @@ Imports Xunit.Runners
 
 ''' <summary>
 ''' Runs this assembly's tests in its own process, with no command-line arguments (the program reads
-''' its command line at load), and ends with the line "N passed, N failed". The variable TESTS,
+''' its command line at load), ends with the line "N passed, N failed" and exits with its code. The variable TESTS,
 ''' when set, picks the tests whose name holds it.
 ''' </summary>
 Public Module Runner
@@ -31,6 +31,10 @@ Public Module Runner
             End While
         End Using
         Console.WriteLine(passed & " passed, " & failed & " failed")
-        Return If(failed = 0 AndAlso passed > 0, 0, 1)
+        Dim code As Integer = If(failed = 0 AndAlso passed > 0, 0, 1)
+        ' Threads the program left behind (a loader waiting on a dialog's gone UI thread, socket loops)
+        ' must not keep the process alive once the tests have ended.
+        Environment.Exit(code)
+        Return code
     End Function
 End Module
