@@ -1,22 +1,22 @@
 Imports Winsock_Orcas
 
 ''' <summary>
-''' The interface server over TCP/IP: it listens on SerSettings' local port for a device (or a telnet
-''' client), lists each line the device sends as a row of Servalues, and sends the text the user
-''' types wrapped in the project's start and stop tags.
+''' The interface server over TCP/IP: it listens on SerSettings' local port for devices (and telnet
+''' clients), keeps each client that connects, lists each line a client sends as a row of Servalues,
+''' and sends the text the user types, wrapped in the project's start and stop tags, to every client.
 ''' </summary>
 Public Class Server
     Inherits FormBase
 
     Protected mConfigurazione As Configurazione
     Friend WithEvents sockServer As New Winsock
-    Friend WithEvents sockClient As New Winsock
+    ''' <summary>The clients connected, one Winsock a connection, each with the part of a line it has sent so far.</summary>
+    Friend ReadOnly Clienti As New Dictionary(Of Winsock, String)
     Friend ReadOnly StatusLbl As New Label
     Friend WithEvents SendTxt As New TextBox
     Friend WithEvents SendBut As New VistaButtonTest.VistaButton
     Friend ReadOnly pannello As New Panel
     Friend ReadOnly Righe As New List(Of Servalues)
-    Private mRicevuto As String = ""
 
     Public Sub New()
         SuspendLayout()
@@ -24,7 +24,6 @@ Public Class Server
         BackColor = Color.LightSlateGray
         ClientSize = New Size(793, 433)
         sockServer.LegacySupport = True
-        sockClient.LegacySupport = True
         StatusLbl.SetBounds(20, 15, 700, 22)
         StatusLbl.ForeColor = Color.White
         StatusLbl.Font = New Font("Calibri", 11.25!, FontStyle.Bold)
@@ -55,7 +54,7 @@ Public Class Server
 
     Public Overridable Sub Avvia()
         Try
-            sockClient.Close()
+            ChiudiClienti()
             sockServer.LocalPort = SerSettings.LocPort
             sockServer.Listen()
             StatusLbl.Text = Nome & " server listening on port " & SerSettings.LocPort
@@ -65,9 +64,16 @@ Public Class Server
     End Sub
 
     Public Overridable Sub Ferma()
-        sockClient.Close()
+        ChiudiClienti()
         sockServer.Close()
         StatusLbl.Text = "Stopped"
+    End Sub
+
+    Private Sub ChiudiClienti()
+        For Each cliente As Winsock In Clienti.Keys
+            cliente.Dispose()
+        Next
+        Clienti.Clear()
     End Sub
 
     ''' <summary>The text wrapped in the start and stop tags of the configuration handed in.</summary>
@@ -84,6 +90,7 @@ Public Class Server
         Dim riga As New Servalues
         Dim y As Integer = 5 + 22 * Righe.Count
         riga.Command.SetBounds(60, y, 660, 20)
+        riga.Command.UseMnemonic = False
         riga.Command.Text = testo
         riga.Command.ForeColor = Color.WhiteSmoke
         riga.IcoValue.SetBounds(10, y, 18, 18)
@@ -97,30 +104,38 @@ Public Class Server
     End Sub
 
     Private Sub sockServer_ConnectionRequest(ByVal sender As Object, ByVal e As WinsockConnectionRequestEventArgs) Handles sockServer.ConnectionRequest
-        mRicevuto = ""
-        sockClient.Accept(e.Client)
+        Dim cliente As New Winsock With {.LegacySupport = True}
+        AddHandler cliente.Connected, AddressOf Cliente_Connected
+        AddHandler cliente.Disconnected, AddressOf Cliente_Disconnected
+        AddHandler cliente.DataArrival, AddressOf Cliente_DataArrival
+        Clienti.Add(cliente, "")
+        cliente.Accept(e.Client)
     End Sub
 
-    Private Sub sockClient_Connected(ByVal sender As Object, ByVal e As WinsockConnectedEventArgs) Handles sockClient.Connected
-        StatusLbl.Text = Nome & " server on port " & SerSettings.LocPort & ": device " & sockClient.RemoteHost & " connected"
+    Private Sub Cliente_Connected(ByVal sender As Object, ByVal e As WinsockConnectedEventArgs)
+        StatusLbl.Text = Nome & " server on port " & SerSettings.LocPort & ": device " & CType(sender, Winsock).RemoteHost & " connected"
     End Sub
 
-    Private Sub sockClient_Disconnected(ByVal sender As Object, ByVal e As EventArgs) Handles sockClient.Disconnected
-        StatusLbl.Text = Nome & " server listening on port " & SerSettings.LocPort
+    Private Sub Cliente_Disconnected(ByVal sender As Object, ByVal e As EventArgs)
+        Clienti.Remove(CType(sender, Winsock))
+        StatusLbl.Text = Nome & " server listening on port " & SerSettings.LocPort & If(Clienti.Count = 0, "", ": " & Clienti.Count & " connected")
     End Sub
 
-    Private Sub sockClient_DataArrival(ByVal sender As Object, ByVal e As WinsockDataArrivalEventArgs) Handles sockClient.DataArrival
-        For Each riga As String In Utility.RigheRicevute(mRicevuto, CType(sockClient.Get(), Byte()))
+    Private Sub Cliente_DataArrival(ByVal sender As Object, ByVal e As WinsockDataArrivalEventArgs)
+        Dim cliente As Winsock = CType(sender, Winsock)
+        For Each riga As String In Utility.RigheRicevute(Clienti(cliente), CType(cliente.Get(), Byte()))
             AggiungiRiga(riga)
         Next
     End Sub
 
     Protected Overridable Sub Invia(ByVal testo As String)
-        If sockClient.State <> WinsockStates.Connected Then
+        If Clienti.Count = 0 Then
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "No device connected.")
             Exit Sub
         End If
-        sockClient.Send(testo & vbCrLf)
+        For Each cliente As Winsock In Clienti.Keys
+            cliente.Send(testo & vbCrLf)
+        Next
     End Sub
 
     Private Sub SendBut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SendBut.Click

@@ -383,7 +383,7 @@ Namespace Global.System.Windows.Forms
 
         Private Function TextWidth(ByVal s As String) As Integer
             If String.IsNullOrEmpty(s) Then Return 0
-            Return TextRenderer.MeasureText(s, Font).Width
+            Return TextRenderer.MeasureText(s, Font, Size.Empty, TextFormatFlags.NoPrefix).Width
         End Function
 
         ''' <summary>The width of a small item in a row: its image, and its text unless compact.</summary>
@@ -514,7 +514,7 @@ Namespace Global.System.Windows.Forms
                 For Each t As RibbonTab In Tabs
                     If t.Active Then g.FillRectangle(active, t.Bounds)
                     g.DrawRectangle(border, t.Bounds)
-                    TextRenderer.DrawText(g, t.Text, Font, t.Bounds, c.TabText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                    TextRenderer.DrawText(g, t.Text, Font, t.Bounds, c.TabText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
                 Next
                 If ActiveTab Is Nothing Then Return
                 For Each p As RibbonPanel In ActiveTab.Panels
@@ -522,7 +522,7 @@ Namespace Global.System.Windows.Forms
                     g.DrawRectangle(border, p.Bounds)
                     Dim cap As New Rectangle(p.Bounds.X, p.Bounds.Bottom - CaptionHeight, p.Bounds.Width, CaptionHeight)
                     g.FillRectangle(active, cap)
-                    TextRenderer.DrawText(g, p.Text, Font, cap, c.TabText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+                    TextRenderer.DrawText(g, p.Text, Font, cap, c.TabText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
                     For Each it As RibbonItem In AllItems(p.Items)
                         DrawItem(g, it, border)
                     Next
@@ -541,18 +541,18 @@ Namespace Global.System.Windows.Forms
                 g.DrawLine(border, r.X + 1, r.Y, r.X + 1, r.Bottom)
             ElseIf TypeOf it Is RibbonItemGroup OrElse TypeOf it Is RibbonTextBox Then
                 If TypeOf it Is RibbonTextBox AndAlso it.MaxSizeMode <> RibbonElementSizeMode.Compact Then
-                    TextRenderer.DrawText(g, it.Text, Font, New Rectangle(r.X, r.Y, r.Width - CType(it, RibbonTextBox).TextBoxWidth, r.Height), textColor, TextFormatFlags.VerticalCenter)
+                    TextRenderer.DrawText(g, it.Text, Font, New Rectangle(r.X, r.Y, r.Width - CType(it, RibbonTextBox).TextBoxWidth, r.Height), textColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
                 End If
             ElseIf IsLarge(it) Then
                 Dim img As Image = If(it.Image, it.SmallImage)
                 If img IsNot Nothing Then DrawImage(g, img, New Rectangle(r.X + (r.Width - 32) \ 2, r.Y + 2, 32, 32), it.Enabled)
-                TextRenderer.DrawText(g, it.Text, Font, New Rectangle(r.X, r.Y + 36, r.Width, r.Height - 36), textColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.WordBreak)
+                TextRenderer.DrawText(g, it.Text, Font, New Rectangle(r.X, r.Y + 36, r.Width, r.Height - 36), textColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
                 g.DrawRectangle(border, r)
             Else
                 Dim img As Image = If(it.SmallImage, it.Image)
                 If img IsNot Nothing Then DrawImage(g, img, New Rectangle(r.X + 2, r.Y + 2, 16, 16), it.Enabled)
                 If it.MaxSizeMode <> RibbonElementSizeMode.Compact Then
-                    TextRenderer.DrawText(g, it.Text, Font, New Rectangle(r.X + 22, r.Y, r.Width - 22, r.Height), textColor, TextFormatFlags.VerticalCenter)
+                    TextRenderer.DrawText(g, it.Text, Font, New Rectangle(r.X + 22, r.Y, r.Width - 22, r.Height), textColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
                 End If
                 g.DrawRectangle(border, r)
             End If

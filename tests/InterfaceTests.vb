@@ -56,18 +56,24 @@ Public Class InterfaceTests
                    Settings(menu, 1, port.ToString())
                    menu.IStartBut.PerformClick()
                    Dim server As Server = RibbonMenu.Forms.OfType(Of Server).First(Function(s) s.GetType() Is GetType(Server))
-                   Using device As New TcpClient("127.0.0.1", port)
-                       Ui.WaitFor(Function() server.StatusLbl.Text.EndsWith("connected"), "the device to be shown")
+                   ' A device and a telnet client: the server keeps both, lists the lines of each and sends to both.
+                   Using device As New TcpClient("127.0.0.1", port), telnet As New TcpClient("127.0.0.1", port)
+                       Ui.WaitFor(Function() server.Clienti.Count = 2 AndAlso server.StatusLbl.Text.EndsWith("connected"), "both clients to be shown")
                        device.GetStream().Write(System.Text.Encoding.ASCII.GetBytes("SCAN 42" & vbCrLf), 0, 9)
                        Ui.WaitFor(Function() server.Righe.Count = 1, "the line to be listed")
-                       Assert.Equal("SCAN 42", server.Righe(0).Command.Text)
+                       telnet.GetStream().Write(System.Text.Encoding.ASCII.GetBytes("QTY 5 & 6" & vbCrLf), 0, 11)
+                       Ui.WaitFor(Function() server.Righe.Count = 2, "the telnet line to be listed")
+                       Assert.Equal({"SCAN 42", "QTY 5 & 6"}, server.Righe.Select(Function(r) r.Command.Text).ToArray())
                        server.SendTxt.Text = "Go ahead"
                        Ui.Click(server.SendBut)
-                       Ui.WaitFor(Function() device.Available > 0, "the text")
-                       Dim buffer(device.Available - 1) As Byte
-                       device.GetStream().Read(buffer, 0, buffer.Length)
-                       Assert.Equal("<<Go ahead>>" & vbCrLf, System.Text.Encoding.ASCII.GetString(buffer))
+                       For Each client As TcpClient In {device, telnet}
+                           Ui.WaitFor(Function() client.Available > 0, "the text")
+                           Dim buffer(client.Available - 1) As Byte
+                           client.GetStream().Read(buffer, 0, buffer.Length)
+                           Assert.Equal("<<Go ahead>>" & vbCrLf, System.Text.Encoding.ASCII.GetString(buffer))
+                       Next
                    End Using
+                   Ui.WaitFor(Function() server.Clienti.Count = 0, "the clients that left to be dropped")
                    menu.IStopBut.PerformClick()
                    Assert.Equal("Stopped", server.StatusLbl.Text)
                    Assert.True(PortIsFree(port))
