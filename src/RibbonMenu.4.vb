@@ -715,11 +715,11 @@ Partial Public Class RibbonMenu
         mFormViewLog.chkScrool_Click(sender, e)
     End Sub
 
-    ''' <summary>Shows Server and Client lines decoded as 5250 (EBCDIC), reloading an open file.</summary>
+    ''' <summary>Shows Server and Client lines decoded as 5250 (EBCDIC), reloading an open file (On line has none).</summary>
     Private Sub EBCDICBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EBCDICBut.Click
         mFormViewLog.Check5250 = Not mFormViewLog.Check5250
         EBCDICBut.SmallImage = StatoImmagine(mFormViewLog.Check5250)
-        If mFormViewLog.LogFileOpened Then
+        If mFormViewLog.LogFileOpened AndAlso ViewLog.FileName <> "" Then
             ViewLog.FilePressed = False
             mFormViewLog.OpenLogFilePress()
         End If

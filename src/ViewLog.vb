@@ -44,6 +44,7 @@ Public Class ViewLog
     Private strLunghezza As String
     Private bytes As Byte()
     Private pointer As Long
+    Private count As Byte()
 
     Public Shared Property FileName() As String
         Get
@@ -885,7 +886,6 @@ Public Class ViewLog
     End Sub
 
     Private Sub TcplogCli_DataArrival(ByVal sender As System.Object, ByVal e As Winsock_Orcas.WinsockDataArrivalEventArgs) Handles TcplogCli.DataArrival
-        Dim count As Byte() = Nothing
         Try
             If Me.InvokeRequired Then
                 Me.Invoke(New DelegatTcplogCli_DataArrival(AddressOf TcplogCli_DataArrival), New Object() {sender, e})

@@ -181,9 +181,10 @@ Namespace Global.System.Windows.Forms
         Inherits RibbonItem
 
         Private mTextBoxText As String = ""
+        Private mTyped As Boolean
         Friend Box As TextBox
 
-        ''' <summary>Raised when the text changes, typed or set.</summary>
+        ''' <summary>Raised when the text is set, and when the user ends typing it (Enter, or leaving the box).</summary>
         Public Event TextBoxTextChanged As EventHandler
 
         Public Property TextBoxWidth As Integer = 100
@@ -199,6 +200,18 @@ Namespace Global.System.Windows.Forms
                 RaiseEvent TextBoxTextChanged(Me, EventArgs.Empty)
             End Set
         End Property
+
+        ''' <summary>Keeps what is typed; the text counts once the user ends typing.</summary>
+        Friend Sub Typed(ByVal text As String)
+            mTextBoxText = text
+            mTyped = True
+        End Sub
+
+        Friend Sub EndTyping(ByVal enter As Boolean)
+            If Not (enter OrElse mTyped) Then Return
+            mTyped = False
+            RaiseEvent TextBoxTextChanged(Me, EventArgs.Empty)
+        End Sub
     End Class
 
     Public Class RibbonPanel
@@ -480,7 +493,9 @@ Namespace Global.System.Windows.Forms
         Private Sub PlaceBox(ByVal tb As RibbonTextBox, ByVal visible As Boolean)
             If tb.Box Is Nothing Then
                 tb.Box = New TextBox With {.Text = tb.TextBoxText, .BorderStyle = BorderStyle.FixedSingle}
-                AddHandler tb.Box.TextChanged, Sub() tb.TextBoxText = tb.Box.Text
+                AddHandler tb.Box.TextChanged, Sub() If tb.Box.Text <> tb.TextBoxText Then tb.Typed(tb.Box.Text)
+                AddHandler tb.Box.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter Then tb.EndTyping(True)
+                AddHandler tb.Box.Leave, Sub() tb.EndTyping(False)
                 Controls.Add(tb.Box)
             End If
             Dim r As Rectangle = tb.Bounds

@@ -56,9 +56,14 @@ Public Class LogTests
                    Ui.DropFile(menu, SampleLog())
                    Dim view As ViewLog = RibbonMenu.FormViewLog
                    Assert.True(menu.LogTab.Active)
-                   menu.GoToLineTxt.TextBoxText = "4"
+                   ' The typed line counts once the user ends typing: Enter, or leaving the box.
+                   Dim box As TextBox = menu.ribbon.Controls.OfType(Of TextBox).First(Function(b) b.Text = "[Go to Line]")
+                   box.Text = "4"
+                   Assert.Equal(0, view.lstViewLog.SelectedIndices.Count)
+                   Ui.TypeAndPress(box, "4")
                    Assert.Equal(3, view.lstViewLog.SelectedIndices(0))
-                   menu.GoToLineTxt.TextBoxText = "9"
+                   box.Text = "9"
+                   Ui.Raise(box, "OnLeave", EventArgs.Empty)
                    menu.SearchTxt.TextBoxText = "search-me"
                    menu.SearchBut.PerformClick()
                    Assert.Equal(4, view.lstViewLog.SelectedIndices(0))
@@ -77,7 +82,8 @@ Public Class LogTests
         device.Start()
         Dim saved As String = Path.Combine(Ui.Documents, "online.log")
         If File.Exists(saved) Then File.Delete(saved)
-        Dim streamed As Byte() = Record("2"c, "scan 12345")
+        ' The first record comes in two reads, the second after it.
+        Dim streamed As Byte() = Record("2"c, "scan 12345").Concat(Record("1"c, "NEXT")).ToArray()
         Try
             Ui.Run(Sub(menu)
                        menu.ribbon.ActivateNextTab()
@@ -87,10 +93,15 @@ Public Class LogTests
                        Dim peer As TcpClient = Nothing
                        Ui.WaitFor(Function() device.Pending(), "the connection to the device")
                        peer = device.AcceptTcpClient()
-                       peer.GetStream().Write(streamed, 0, streamed.Length)
                        Dim view As ViewLog = RibbonMenu.FormViewLog
-                       Ui.WaitFor(Function() view.lstViewLog.Items.Count = 1, "the record to be listed")
-                       Assert.Equal("scan 12345", view.lstViewLog.Items(0).SubItems(3).Text)
+                       peer.GetStream().Write(streamed, 0, 33)
+                       Ui.Pump(500)
+                       peer.GetStream().Write(streamed, 33, streamed.Length - 33)
+                       Ui.WaitFor(Function() view.lstViewLog.Items.Count = 2, "the records to be listed")
+                       Assert.Equal({"scan 12345", "NEXT"}, Lines(view).Select(Function(l) l.Split("|"c)(3)).Reverse().ToArray())
+                       ' 5250 while On line, with no file open, only changes how lines are shown.
+                       menu.EBCDICBut.PerformClick()
+                       Assert.Equal(2, view.lstViewLog.Items.Count)
                        Ui.OnDialog(Of SaveProject)(Sub(f)
                                                        f.ExpTree.ExpandANode(Ui.Documents)
                                                        f.PrjNameTxt.Text = "online"
