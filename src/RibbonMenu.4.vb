@@ -800,16 +800,20 @@ Partial Public Class RibbonMenu
         mFormListener.BringToFront()
     End Sub
 
-    ''' <summary>Start and Stop switch the training server on or off; each acts only in its direction.</summary>
-    Private Sub TStartStopBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TStartBut.Click, TStopBut.Click
+    ''' <summary>Start and Stop switch the training server on or off; each acts only in its direction. Closing the project stops it too.</summary>
+    Friend Sub TStartStopBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TStartBut.Click, TStopBut.Click
         If Not mPrjOpened Then Exit Sub
         Dim inAscolto As Boolean = mFormListener.TnLink.sockSrv.State = Winsock_Orcas.WinsockStates.Listening
         If inAscolto = (sender Is TStopBut) Then mFormListener.SSListenerServer(sender, e)
     End Sub
 
+    ''' <summary>The dialog shows the port the running server uses; while it runs, a port typed is refused and not kept.</summary>
     Private Sub TSettingsBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSettingsBut.Click
+        Dim porta As Integer = TrainSettings.LocPort
+        If Link.Started Then TrainSettings.LocPort = mFormListener.TnLink.sockSrv.LocalPort
         TrainSettings.ShowDialog()
         mFormListener.SetTnLinkPort()
+        If Link.Started Then TrainSettings.LocPort = porta
     End Sub
 #End Region
 

@@ -429,6 +429,7 @@ Public Class UtilityRibbonMenu
                 ' PrjSaved is only cleared in this method, so a project left untouched since open
                 ' or last save closes without asking.
                 If RibbonMenu.PrjSaved Then
+                    RibbonMenu.TStartStopBut_Click(RibbonMenu.TStopBut, EventArgs.Empty)
                     For Each f As Form In RibbonMenu.Forms
                         f.Visible = False
                     Next
@@ -462,6 +463,7 @@ Public Class UtilityRibbonMenu
                 ' Only Yes closes. No and Cancel both leave the project open and return False,
                 ' which makes callers abort their own action.
                 If ris = NorderenMsgBox.Risultato.Yes Then
+                    RibbonMenu.TStartStopBut_Click(RibbonMenu.TStopBut, EventArgs.Empty)
                     For Each f As Form In RibbonMenu.Forms
                         f.Visible = False
                     Next

@@ -70,7 +70,19 @@ Public Class TrainingTests
                    manage.init()
                    manage.UsersList.SelectedIndex = 0
                    Assert.Equal({"enter", "tab"}, manage.HistoryList.Items.Cast(Of String).Select(Function(h) h.Substring(0, h.IndexOf(" - "))).ToArray())
-                   Assert.Equal({"Group ListenPlant saved."}, Ui.Messages.ToArray())
+                   ' While it runs, the settings show its port and refuse another; closing the project stops it.
+                   menu.TStartBut.PerformClick()
+                   Dim shown As String = Nothing
+                   Ui.OnDialog(Of TrainSettings)(Sub(f)
+                                                     shown = f.TxtLocPort.Text
+                                                     f.TxtLocPort.Text = Ui.FreePort().ToString()
+                                                     Ui.Click(f.SaveBut)
+                                                 End Sub)
+                   menu.TSettingsBut.PerformClick()
+                   Assert.Equal({port.ToString(), port.ToString()}, {shown, TrainSettings.LocPort.ToString()})
+                   menu.ribbon.OrbDropDown.MenuItems(4).PerformClick()
+                   Assert.False(Link.Started)
+                   Assert.Equal({"Group ListenPlant saved.", "Before changing the port you must stop the server."}, Ui.Messages.ToArray())
                End Sub)
     End Sub
 
