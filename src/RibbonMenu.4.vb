@@ -596,6 +596,11 @@ Partial Public Class RibbonMenu
     End Sub
 
 
+    ''' <summary>A click or a move of the mouse on the ribbon brings the title up to date with the project's state.</summary>
+    Private Sub ribbon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribbon.Click, ribbon.MouseMove
+        ActiveStateChange(sender, e)
+    End Sub
+
     'Alla variazione dei Tab devo riposizionare i comandi
     Public Shared Sub ActiveStateChange(ByVal sender As Object, ByVal e As System.EventArgs)
         ' This method is Shared, so it reaches the window through the default instance

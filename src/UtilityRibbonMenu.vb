@@ -593,7 +593,7 @@ Public Class UtilityRibbonMenu
         Else
             ' Same layout: the working set still holds the defaults loaded above, so the project's
             ' file is read into it again.
-            Configurazione.Instance.Inizializza(Directory, "vo-CE.ini", "sistema")
+            Configurazione.Instance.Inizializza(Directory, mNomeProgetto, "sistema")
         End If
 
         ' The defaults are loaded as the original-value set only to feed CheckDefault, then

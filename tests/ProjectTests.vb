@@ -18,7 +18,7 @@ Public Class ProjectTests
                    Orb(menu, 0).PerformClick()
                    Assert.Empty(Ui.Messages)
                    Assert.True(File.Exists(Path.Combine(folder, "default_eng.bnf")))
-                   Assert.True(File.Exists(Path.Combine(folder, "default_eng.lcf")))
+                   Assert.True(New FileInfo(Path.Combine(folder, "default_eng.lcf")).Length > 0)
                    Assert.True(RibbonMenu.PrjOpened)
                    Assert.True(RibbonMenu.FormMainSetup.Visible)
                    Assert.Equal("80", RibbonMenu.FormMainSetup.TextVolume.Text)
@@ -48,11 +48,14 @@ Public Class ProjectTests
 
     <Fact>
     Public Sub OpenRefusesOtherFilesAndOpensTheIni()
-        Dim ini As String = Ui.CopyOfDefaults("OpenPlant")
+        ' An .ini of another name beside the folder's vo-CE.ini is read under its own name.
+        Dim project As String = Ui.CopyOfDefaults("OpenPlant")
+        Dim ini As String = Path.Combine(Path.GetDirectoryName(project), "north.ini")
+        File.WriteAllText(ini, File.ReadAllText(project).Replace("VOLUME=80", "VOLUME=21"))
         Ui.Run(Sub(menu)
                    Ui.OnDialog(Of OpenProject)(Sub(f)
                                                    f.ExpTree.ExpandANode(Path.GetDirectoryName(ini))
-                                                   For Each name As String In {"default_eng.bnf", "vo-CE.ini"}
+                                                   For Each name As String In {"default_eng.bnf", "north.ini"}
                                                        f.lv1.SelectedItems.Clear()
                                                        f.lv1.Items.Cast(Of ListViewItem).First(Function(i) i.Text = name).Selected = True
                                                        Ui.Raise(f.lv1, "OnDoubleClick", EventArgs.Empty)
@@ -62,6 +65,7 @@ Public Class ProjectTests
                    Assert.Single(Ui.Messages)
                    Assert.StartsWith("Unable to open file", Ui.Messages(0))
                    Assert.True(RibbonMenu.PrjOpened)
+                   Assert.Equal("21", RibbonMenu.FormMainSetup.TextVolume.Text)
                    Assert.Equal("vo-CE Tools - " & ini, menu.Text)
                End Sub)
     End Sub
@@ -73,6 +77,9 @@ Public Class ProjectTests
                    Ui.DropFile(menu, ini)
                    Assert.True(RibbonMenu.PrjOpened)
                    RibbonMenu.FormMainSetup.TextVolume.Text = "75"
+                   ' A title set elsewhere (the log view's On line sets its own) comes back as the mouse moves on the ribbon.
+                   menu.Text = "vo-CE Tools"
+                   Ui.Raise(menu.ribbon, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
                    Assert.EndsWith("*", menu.Text)
                    Orb(menu, 2).PerformClick()
                    Assert.False(menu.Text.EndsWith("*"))
