@@ -3,11 +3,11 @@ Imports Xunit.Runners
 
 ''' <summary>
 ''' Runs this assembly's tests in its own process, with no command-line arguments (the program reads
-''' its command line at load), ends with the line "N passed, N failed" and exits with its code. The variable TESTS,
-''' when set, picks the tests whose name holds it.
+''' its command line at load), ends with the line "N passed, N failed" and exits with its code. The
+''' variable TESTS, when set, picks the tests whose name holds it.
 ''' </summary>
 Public Module Runner
-    Public Function Main(ByVal args As String()) As Integer
+    Public Sub Main(ByVal args As String())
         Dim passed As Integer = 0
         Dim failed As Integer = 0
         Dim done As New ManualResetEvent(False)
@@ -31,10 +31,8 @@ Public Module Runner
             End While
         End Using
         Console.WriteLine(passed & " passed, " & failed & " failed")
-        Dim code As Integer = If(failed = 0 AndAlso passed > 0, 0, 1)
         ' Threads the program left behind (a loader waiting on a dialog's gone UI thread, socket loops)
         ' must not keep the process alive once the tests have ended.
-        Environment.Exit(code)
-        Return code
-    End Function
+        Environment.Exit(If(failed = 0 AndAlso passed > 0, 0, 1))
+    End Sub
 End Module
