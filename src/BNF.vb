@@ -19,6 +19,8 @@ Public Class BNF
     Private pathBNF As String
     Private oldpathBNF As String
     Private bnfSaved As Boolean = True
+    ''' <summary>The tooltips of the rows, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
 
 #Region "OVERRIDE METHOD"
     ''' <summary>
@@ -60,10 +62,9 @@ Public Class BNF
         'inizializzazione array di files
         files = New ArrayList()
         For fileIndex As Integer = 0 To Directory.GetFiles(UtilityRibbonMenu.Directory).Length - 1
-            ' The last three characters are compared case-sensitively. Only names ending in
-            ' lowercase bnf are listed, with or without a dot before them.
-            Dim ext As String = Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex).Substring(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex).Length - 3, 3)
-            If (ext = "bnf") Then
+            ' Files whose extension is .bnf, in any case, are listed.
+            Dim ext As String = IO.Path.GetExtension(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex)).ToLower
+            If (ext = ".bnf") Then
                 files.Add(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex).ToString)
             End If
         Next fileIndex
@@ -83,7 +84,9 @@ Public Class BNF
         If (Me.Controls.Contains(pannello)) Then
             Me.Controls.Remove(pannello)
         End If
+        Dim vecchio As Panel = pannello
         pannello = New Panel
+        suggerimenti.RemoveAll()
         ' The keys are row indexes as Integer, matching the string Tag on every row control.
         ' Handlers parse the Tag back to find the row's Bnfvalues.
         table = New Hashtable
@@ -140,7 +143,7 @@ Public Class BNF
             IconComp(i).Top = gapTop + (distance * i)
             IconComp(i).Tag = i.ToString
             IconComp(i).Visible = False
-            Dim ToolTipIconComp As ToolTip = New ToolTip()
+            Dim ToolTipIconComp As ToolTip = suggerimenti
             ToolTipIconComp.SetToolTip(IconComp(i), "Compile")
             AddHandler IconComp(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconComp(i).MouseLeave, AddressOf Txt_MouseLeave
@@ -159,7 +162,7 @@ Public Class BNF
             IconEdit(i).Top = gapTop + (distance * i)
             IconEdit(i).Tag = i.ToString
             IconEdit(i).Visible = False
-            Dim ToolTipIconEdit As ToolTip = New ToolTip()
+            Dim ToolTipIconEdit As ToolTip = suggerimenti
             ToolTipIconEdit.SetToolTip(IconEdit(i), "Edit")
             AddHandler IconEdit(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconEdit(i).MouseLeave, AddressOf Txt_MouseLeave
@@ -178,7 +181,7 @@ Public Class BNF
             IconSaveAs(i).Top = gapTop + (distance * i)
             IconSaveAs(i).Tag = i.ToString
             IconSaveAs(i).Visible = False
-            Dim ToolTipIconSaveAs As ToolTip = New ToolTip()
+            Dim ToolTipIconSaveAs As ToolTip = suggerimenti
             ToolTipIconSaveAs.SetToolTip(IconSaveAs(i), "Save As")
             AddHandler IconSaveAs(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconSaveAs(i).MouseLeave, AddressOf Txt_MouseLeave
@@ -197,7 +200,7 @@ Public Class BNF
             IconDel(i).Top = gapTop + (distance * i)
             IconDel(i).Tag = i.ToString
             IconDel(i).Visible = False
-            Dim ToolTipIconDel As ToolTip = New ToolTip()
+            Dim ToolTipIconDel As ToolTip = suggerimenti
             ToolTipIconDel.SetToolTip(IconDel(i), "Delete")
             AddHandler IconDel(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconDel(i).MouseLeave, AddressOf Txt_MouseLeave
@@ -211,13 +214,13 @@ Public Class BNF
 
         IconOpen.Left = 20
         ' After the loop i equals files.Count, so the New icon sits just below the last row. With
-        ' 3 files that is 20 + 25*3 + 5 = 100.
-        IconOpen.Top = gapTop + (distance * i) + 5
+        ' 3 files that is 20 + 25*3 + 5 = 100; with none it sits below the "No files" label.
+        IconOpen.Top = gapTop + (distance * Math.Max(i, 1)) + 5
         IconOpen.Visible = True
         IconOpen.Height = 20
         IconOpen.Width = 28
         IconOpen.BackColor = Color.Transparent
-        Dim ToolTipIconOpen As ToolTip = New ToolTip()
+        Dim ToolTipIconOpen As ToolTip = suggerimenti
         ToolTipIconOpen.SetToolTip(IconOpen, "New")
         ' Adding the designer's IconOpen to the new panel moves it out of the panel that was just
         ' removed. Without this step it would disappear with the old list.
@@ -229,9 +232,11 @@ Public Class BNF
         IconRefresh.Height = 20
         IconRefresh.Width = 28
         IconRefresh.BackColor = Color.Transparent
-        Dim ToolTipIconRefresh As ToolTip = New ToolTip()
+        Dim ToolTipIconRefresh As ToolTip = suggerimenti
         ToolTipIconRefresh.SetToolTip(Me.IconRefresh, "Refresh")
         pannello.Controls.Add(Me.IconRefresh)
+        ' The designer's icons now stand in the new panel, so the old one is released with its rows.
+        If vecchio IsNot Nothing Then vecchio.Dispose()
 
         pannello.Left = 20
         pannello.Top = gapTop
@@ -359,11 +364,12 @@ Public Class BNF
             bnf = IO.Path.Combine(filedir, "default_" + tlw.ToLower + ".bnf")
             lcf = IO.Path.Combine(filedir, "default_" + tlw.ToLower + ".lcf")
 
-            ' Hour, minute and second are not zero-padded. At 14:05:09 the name is
-            ' default_<tlw>1459.bnf. Two clicks in the same second give the same name, so
-            ' File.Copy throws on the existing target and the error box is shown.
-            nameFileBnf = "default_" + tlw.ToLower + Now.Hour.ToString + Now.Minute.ToString + Now.Second.ToString + ".bnf"
-            nameFileLcf = "default_" + tlw.ToLower + Now.Hour.ToString + Now.Minute.ToString + Now.Second.ToString + ".lcf"
+            ' Hour, minute and second are zero-padded and read once for both files. At 14:05:09
+            ' the name is default_<tlw>140509.bnf. Two clicks in the same second give the same
+            ' name, so File.Copy throws on the existing target and the error box is shown.
+            Dim ora As String = Now.ToString("HHmmss")
+            nameFileBnf = "default_" + tlw.ToLower + ora + ".bnf"
+            nameFileLcf = "default_" + tlw.ToLower + ora + ".lcf"
 
             nameFileBnf = UtilityRibbonMenu.Directory + "\" + nameFileBnf
             nameFileLcf = UtilityRibbonMenu.Directory + "\" + nameFileLcf
@@ -456,7 +462,9 @@ Public Class BNF
                 If (result = NorderenMsgBox.Risultato.Yes) Then
                     WriteRichText(oldpathBNF)
                 ElseIf (result = NorderenMsgBox.Risultato.Cancel) Then
-                    ' Cancel keeps the current editor contents, and the new file is not loaded.
+                    ' Cancel keeps the current editor contents, and the new file is not loaded:
+                    ' Save still writes to the file in the editor.
+                    pathBNF = oldpathBNF
                     Return
                 End If
             End If
@@ -465,15 +473,22 @@ Public Class BNF
             TextCurFile.Text = tmpBnfValue.File.Text
             lineCounter = 1
             oldpathBNF = tmpBnfValue.FilePath.Text
-            fileStream = New FileStream(tmpBnfValue.FilePath.Text, FileMode.Open, FileAccess.Read)
-            streamReader = New StreamReader(fileStream)
-            streamReader.BaseStream.Seek(0, SeekOrigin.Begin)
+            Try
+                fileStream = New FileStream(tmpBnfValue.FilePath.Text, FileMode.Open, FileAccess.Read)
+                streamReader = New StreamReader(fileStream)
+                streamReader.BaseStream.Seek(0, SeekOrigin.Begin)
 
-            Do While streamReader.Peek() > -1
-                ' ReadLine drops the line terminator, so each line is re-terminated with CRLF.
-                RichTextBox1.AppendText(streamReader.ReadLine() + vbCrLf)
-            Loop
-            streamReader.Close()
+                Do While streamReader.Peek() > -1
+                    ' ReadLine drops the line terminator, so the lines are joined again with CRLF.
+                    ' The last one gets none, as saving ends every line, the last one too.
+                    RichTextBox1.AppendText(streamReader.ReadLine())
+                    If streamReader.Peek() > -1 Then RichTextBox1.AppendText(vbCrLf)
+                Loop
+            Catch ex As Exception
+                NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error opening file. " + ex.Message)
+            Finally
+                If fileStream IsNot Nothing Then fileStream.Close()
+            End Try
             RichTextBox1.ScrollBars = RichTextBoxScrollBars.Both
             ' Clear and AppendText above fire TextChanged, which sets bnfSaved to False. The flag
             ' must be reset after the load, or every freshly opened file would count as modified.
@@ -487,9 +502,10 @@ Public Class BNF
     ''' <param name="path"></param>
     ''' <remarks></remarks>
     Private Sub WriteRichText(ByVal path As String)
+        Dim fileStream As FileStream = Nothing
         Try
             ' FileMode.Create truncates an existing file before writing.
-            Dim fileStream As FileStream = New FileStream(path, FileMode.Create)
+            fileStream = New FileStream(path, FileMode.Create)
             Dim streamWriter As New StreamWriter(fileStream)
 
             ' Every line is written with Environment.NewLine, so the saved file has CRLF line
@@ -505,6 +521,8 @@ Public Class BNF
             bnfSaved = True
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error saving file. " + ex.Message)
+        Finally
+            If fileStream IsNot Nothing Then fileStream.Close()
         End Try
     End Sub
 
@@ -520,8 +538,8 @@ Public Class BNF
         Dim tmpBnfValue As Bnfvalues = table(Integer.Parse(sender.tag))
         Dim tmpPath As String = tmpBnfValue.FilePath.Text
         Dim fileContent As String = Read(tmpPath)
-        ' Read returns "" on any read error, so an unreadable file is sent to the service as empty
-        ' content.
+        ' Read has already reported a file it could not read: nothing is sent to the service.
+        If fileContent Is Nothing Then Return
         Dim bytesContent As Byte() = System.Text.Encoding.UTF8.GetBytes(fileContent)
 
         Try
@@ -542,9 +560,9 @@ Public Class BNF
                 Return
             End If
 
-            ' The output goes next to the grammar with .bnf swapped for .lcf, for example
-            ' grammar.bnf becomes grammar.lcf.
-            tmpPath = tmpPath.Replace(".bnf", ".lcf")
+            ' The output goes next to the grammar with its extension swapped for .lcf, for
+            ' example grammar.bnf becomes grammar.lcf.
+            tmpPath = IO.Path.ChangeExtension(tmpPath, ".lcf")
             If Not (IO.File.Exists(tmpPath)) Then
                 If (Write(tmpPath, lcfBuffer)) Then
                     NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Information, NorderenMsgBox.Stile.OnlyOk, tmpPath + " successfully created.")
@@ -610,9 +628,9 @@ Public Class BNF
             textContent = reader.ReadToEnd()
             reader.Close()
         Catch ex As Exception
-            ' Every failure returns "", so callers cannot tell an empty file from an unreadable
-            ' one.
-            Return ("")
+            ' A file that cannot be read is reported and gives Nothing, unlike an empty file.
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error reading file. " + ex.Message)
+            Return (Nothing)
         End Try
         Return (textContent)
     End Function
@@ -655,8 +673,10 @@ Public Class BNF
             End If
 
             TextCurFile.Text = IO.Path.GetFileName(filedir)
-            ' From here on Save writes to the new file.
+            ' From here on Save, and the question asked when another file is opened, write to the
+            ' new file.
             pathBNF = filedir
+            oldpathBNF = filedir
 
             ' refresh Panel
             iconRefresh_Click(sender, e)

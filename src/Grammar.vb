@@ -9,6 +9,7 @@ Public Class Grammar
             ' The value typed at load is kept so an invalid entry can be rolled back to it. If the
             ' conversion fails, the error is shown and the tooltips are not loaded.
             If TextBonusvalue.Text <> "" Then BonusvalueIni = Convert.ToInt64(TextBonusvalue.Text)
+            If TextConfidence.Text <> "" Then ConfidenceIni = Convert.ToInt64(TextConfidence.Text)
             contextNameLoad()
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error initializing Grammar.")
@@ -60,7 +61,7 @@ Public Class Grammar
             Dim name As String = TextBonusvalue.Tag.substring(indexentries + 1, TextBonusvalue.Tag.Length - indexentries - 1)
 
             If TextBonusvalue.Text <> "" Then
-                If IsNumeric(TextBonusvalue.Text) Then
+                If Long.TryParse(TextBonusvalue.Text, Nothing) Then
                     If HScrollBonusvalue.Minimum <= Convert.ToInt64(TextBonusvalue.Text) And Convert.ToInt64(TextBonusvalue.Text) <= max Then
                         HScrollBonusvalue.Value = Convert.ToInt64(TextBonusvalue.Text)
                     Else
@@ -82,9 +83,11 @@ Public Class Grammar
                     End If
                 End If
             Else
-                ' Clearing the text moves the slider to Minimum but leaves the text empty.
+                ' Clearing the text moves the slider to Minimum but leaves the text empty. The
+                ' update is re-armed after it, whether or not the slider moved.
                 reset = False
                 HScrollBonusvalue.Value = HScrollBonusvalue.Minimum
+                reset = True
             End If
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, ex.Message)
@@ -93,8 +96,8 @@ Public Class Grammar
 
     ''' <summary>
     ''' Shared by both slider pairs. When the text is emptied, it is set to False so that moving the
-    ''' slider to Minimum does not write that number back into the empty box. The next ValueChanged
-    ''' sets it to True again.
+    ''' slider to Minimum does not write that number back into the empty box. The handler sets it
+    ''' to True again once the slider is set.
     ''' </summary>
     Private reset As Boolean = True
     Private Sub HScrollBonusvalue_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HScrollBonusvalue.ValueChanged
@@ -124,10 +127,13 @@ Public Class Grammar
     End Sub
 
     ''' <summary>
-    ''' The list is rebuilt on every click, so files added to the folder after load show up.
+    ''' The list is rebuilt on every click, so files added to the folder after load show up. The
+    ''' name chosen stays.
     ''' </summary>
     Private Sub ComboBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox1.Click
+        Dim scelto As String = ComboBox1.Text
         contextNameLoad()
+        ComboBox1.Text = scelto
     End Sub
 
     Dim ConfidenceIni As Integer = -1
@@ -143,7 +149,7 @@ Public Class Grammar
             Dim name As String = TextConfidence.Tag.substring(indexentries + 1, TextConfidence.Tag.Length - indexentries - 1)
 
             If TextConfidence.Text <> "" Then
-                If IsNumeric(TextConfidence.Text) Then
+                If Long.TryParse(TextConfidence.Text, Nothing) Then
                     If HScrollConfidence.Minimum <= Convert.ToInt64(TextConfidence.Text) And Convert.ToInt64(TextConfidence.Text) <= max Then
                         HScrollConfidence.Value = Convert.ToInt64(TextConfidence.Text)
                     Else
@@ -165,6 +171,7 @@ Public Class Grammar
             Else
                 reset = False
                 HScrollConfidence.Value = HScrollConfidence.Minimum
+                reset = True
             End If
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, ex.Message)

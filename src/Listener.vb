@@ -74,7 +74,7 @@ Public Class Listener
             lunghezzaDirectory = directory.LastIndexOf(IO.Path.DirectorySeparatorChar)
             gruppoScelto = directory.Substring(lunghezzaDirectory + 1, directory.Length - lunghezzaDirectory - 1)
 
-            setAndOpenCN()
+            If Not setAndOpenCN() Then Exit Sub
             rs.Open("SELECT * FROM [GROUP] WHERE GROUPID = '" & SqlText(gruppoScelto) & "'", CN, CursorTypeEnum.adOpenKeyset)
             If rs.EOF Then
                 Label7.Visible = True
@@ -101,6 +101,7 @@ Public Class Listener
                 GRPLabel2.Text = rs.Fields("BNFname").Value
             End If
             rs.Close()
+            CN.Close()
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error loading data from the training database.")
         End Try
@@ -130,7 +131,7 @@ Public Class Listener
             addlog("Training stopped")
         Else
 
-            setAndOpenCN()
+            If Not setAndOpenCN() Then Exit Sub
             index = 0
             TrainedWordList.Items.Clear()
             trainLogon = ""
@@ -162,18 +163,21 @@ Public Class Listener
 
             trainLogon = beginString & trainLogon & endString
             noTrain = beginString & noTrain & endString
+            okTrain = beginString & okTrain & endString
             NoUserTraining = beginString & NoUserTraining & endString
 
         End If
 
     End Sub
-    Private Sub setAndOpenCN()
+    ''' <summary>Opens the training database; False, once reported, when its file is missing.</summary>
+    Private Function setAndOpenCN() As Boolean
 
         rs = New ADODB.Recordset()
         CN = New Connection()
 
         If Not IO.File.Exists(RibbonMenu.PathVoCEdb) Then
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error loading vo-CEdb.mdb")
+            Return False
         Else
             CN.ConnectionString = RibbonMenu.ConnVoCEdb
             CN.Open()
@@ -181,8 +185,9 @@ Public Class Listener
             cmd = New ADODB.Command
             cmd.ActiveConnection = CN
         End If
+        Return True
 
-    End Sub
+    End Function
 
     Private Shared Function SqlText(ByVal value As Object) As String
         Return Replace(CStr(value), "'", "''")
@@ -227,6 +232,7 @@ Public Class Listener
 
         SocketList.Items.Add(str)
         Me.Controls.Remove(pannelloLog)
+        If pannelloLog IsNot Nothing Then pannelloLog.Dispose()
         Dim testo(SocketList.Items.Count) As TextBox
         pannelloLog = New Panel
 
@@ -300,6 +306,8 @@ Public Class Listener
                     If Write(strBnfPath) Then
                         NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Information, NorderenMsgBox.Stile.OnlyOk, strBnfPath & " successfully created.")
                     End If
+                ElseIf risposta = NorderenMsgBox.Risultato.Cancel Then
+                    Exit Sub
                 End If
             End If
 
@@ -308,6 +316,7 @@ Public Class Listener
             BnfNamePath = strBnfPath
 
             Dim filedata As String = Read(BnfNamePath)
+            If filedata Is Nothing Then Exit Sub
             Dim buffer() As Byte = System.Text.Encoding.UTF8.GetBytes(filedata)
 
             Try
@@ -326,7 +335,7 @@ Public Class Listener
                     Exit Sub
                 Else
                     ' scrittura file .Lcf
-                    Dim strLcfPath As String = BnfNamePath.Replace(".bnf", ".lcf")
+                    Dim strLcfPath As String = Path.ChangeExtension(BnfNamePath, ".lcf")
                     If Not IO.File.Exists(strLcfPath) Then
                         If Write(strLcfPath, ris) Then
                             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Information, NorderenMsgBox.Stile.OnlyOk, strLcfPath & " successfully created.")
@@ -352,7 +361,7 @@ Public Class Listener
                         End If
                     End If
 
-                    setAndOpenCN()
+                    If Not setAndOpenCN() Then Exit Sub
 
                     cmd.CommandText = "UPDATE [GROUP] SET BNFtrain = '" & SqlText(Path.GetFileName(strBnfPath)) & "', LCFtrain = '" & SqlText(Path.GetFileName(strLcfPath)) & "' WHERE GROUPID = '" & SqlText(gruppoScelto) & "'"
                     cmd.Execute()
@@ -378,7 +387,9 @@ Public Class Listener
             sData = sr.ReadToEnd()
             sr.Close()
         Catch ex As Exception
-            Read = ""
+            ' An unreadable file is reported and gives Nothing, so no empty grammar is compiled.
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error loading " & fileName & ". " & ex.Message)
+            Read = Nothing
             Exit Function
         End Try
 
@@ -401,9 +412,10 @@ Public Class Listener
         Dim tw As String
         Dim startgram As String
         Dim toAppend As String
-        Dim sr As New StreamReader(Manage.BNFNamePath)
+        Dim sr As StreamReader = Nothing
 
         Try
+            sr = New StreamReader(Manage.BNFNamePath)
             Dim temp As String
             Dim fl As Boolean
 
@@ -430,11 +442,12 @@ Public Class Listener
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error loading " & Manage.BNFNamePath)
             Return False
         Finally
-            sr.Close()
+            If sr IsNot Nothing Then sr.Close()
         End Try
         toAppend = ""
-        Dim sw As New StreamWriter(file)
+        Dim sw As StreamWriter = Nothing
         Try
+            sw = New StreamWriter(file)
             sw.WriteLine(triggerword)
             sw.WriteLine()
             sw.WriteLine(language)
@@ -458,7 +471,7 @@ Public Class Listener
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error saving " & file)
             Return False
         Finally
-            sw.Close()
+            If sw IsNot Nothing Then sw.Close()
         End Try
 
         Return True
@@ -499,7 +512,7 @@ Errore:
                 TnLink.SendString(1, trainLogon)
                 addlog("Asked for logon")
             Catch ex As Exception
-
+                addlog(ex.Message)
             End Try
         End If
     End Sub
@@ -524,7 +537,7 @@ Errore:
 
             datoInProgress(index) = user
 
-            setAndOpenCN()
+            If Not setAndOpenCN() Then Exit Sub
             SocketAppList.Items.Clear()
 
             If UCase(user) = UCase(endTrain) Then

@@ -12,6 +12,11 @@ Public Class BnfTests
             First(Function(p) p.Image Is template.Image AndAlso CStr(p.Tag) = row.ToString())
     End Function
 
+    ''' <summary>The row of a grammar file, by its name.</summary>
+    Private Shared Function RowOf(ByVal bnf As BNF, ByVal name As String) As Integer
+        Return CInt(bnf.Controls.OfType(Of Panel).SelectMany(Function(p) p.Controls.OfType(Of Label)).First(Function(l) l.Text = name).Tag)
+    End Function
+
     <Fact>
     Public Sub CompilingAGrammarWritesTheLcfTheServiceAnswers()
         Ui.StartLcfService()
@@ -60,5 +65,47 @@ Public Class BnfTests
                    Assert.Empty(Ui.Messages)
                End Sub)
         Assert.Contains("<command>: enter | tab | repeat | back;", File.ReadAllLines(grammar))
+    End Sub
+
+    <Fact>
+    Public Sub EditsGoToTheFileInTheEditorWhateverRowIsClicked()
+        Dim ini As String = Ui.CopyOfDefaults("SwitchBnfPlant")
+        Dim folder As String = Path.GetDirectoryName(ini)
+        Dim grammar As String = Path.Combine(folder, "default_eng.bnf")
+        Dim other As String = Path.Combine(folder, "other.bnf")
+        File.WriteAllText(other, "#BNF+EM V2.1;" & vbCrLf)
+        File.WriteAllText(Path.Combine(folder, "gone.bnf"), "")
+        Ui.Run(Sub(menu)
+                   Ui.DropFile(menu, ini)
+                   Dim bnf As BNF = ShowBnf(menu)
+                   Ui.Click(RowIcon(bnf, bnf.IconEdit, RowOf(bnf, "default_eng.bnf")))
+                   bnf.RichTextBox1.AppendText(vbLf & "<one>: one;")
+                   ' Cancel keeps the file in the editor, and Save writes it there.
+                   Ui.Answers.Enqueue("Cancel")
+                   Ui.Click(RowIcon(bnf, bnf.IconEdit, RowOf(bnf, "other.bnf")))
+                   Ui.Click(bnf.SaveBut)
+                   ' After Save as, the editor holds the copy: later edits are saved to it.
+                   Ui.OnDialog(Of SaveProject)(Sub(f)
+                                                   f.ExpTree.ExpandANode(folder)
+                                                   f.PrjNameTxt.Text = "copy.bnf"
+                                                   Ui.Click(f.SaveBut)
+                                               End Sub)
+                   Ui.Click(RowIcon(bnf, bnf.IconSaveAs, RowOf(bnf, "default_eng.bnf")))
+                   bnf.RichTextBox1.AppendText(vbLf & "<two>: two;")
+                   Ui.Answers.Enqueue("Yes")
+                   Ui.Click(RowIcon(bnf, bnf.IconEdit, RowOf(bnf, "other.bnf")))
+                   ' A file gone since the list was made is reported.
+                   Dim gone As PictureBox = RowIcon(bnf, bnf.IconEdit, RowOf(bnf, "gone.bnf"))
+                   File.Delete(Path.Combine(folder, "gone.bnf"))
+                   Ui.Click(gone)
+                   Assert.Equal(3, Ui.Messages.Count)
+                   Assert.Equal({"The file " & grammar & " has been changed. Do you want to save it?",
+                                 "The file " & Path.Combine(folder, "copy.bnf") & " has been changed. Do you want to save it?"}, Ui.Messages.Take(2).ToArray())
+                   Assert.StartsWith("Error opening file. ", Ui.Messages(2))
+               End Sub)
+        Assert.Equal("#BNF+EM V2.1;" & vbCrLf, File.ReadAllText(other))
+        Assert.Contains("<one>: one;", File.ReadAllLines(grammar))
+        Assert.DoesNotContain("<two>: two;", File.ReadAllLines(grammar))
+        Assert.Contains("<two>: two;", File.ReadAllLines(Path.Combine(folder, "copy.bnf")))
     End Sub
 End Class

@@ -45,9 +45,13 @@ Public Class ManagerFormTests
                    Dim main As MainSetup = RibbonMenu.FormMainSetup
                    main.TextVolume.Text = "150"
                    main.TextRate.Text = "abc"
-                   Assert.Equal({"VOLUME: the value must be between 1 and 100.", "RATE: only numbers are allowed"}, Ui.Messages.ToArray())
+                   Dim grammar As Grammar = Ui.FormOf(Of Grammar)()
+                   grammar.TextConfidence.Text = "20000"
+                   Assert.Equal({"VOLUME: the value must be between 1 and 100.", "RATE: only numbers are allowed",
+                                 "CONFIDENCE: the value must be between 0 and 10000."}, Ui.Messages.ToArray())
                    Assert.Equal("80", main.TextVolume.Text)
                    Assert.Equal("50", main.TextRate.Text)
+                   Assert.Equal("50", grammar.TextConfidence.Text)
                End Sub)
     End Sub
 

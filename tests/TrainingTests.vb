@@ -56,7 +56,10 @@ Public Class TrainingTests
                                                      Ui.Click(f.SaveBut)
                                                  End Sub)
                    menu.TSettingsBut.PerformClick()
+                   ' Each line of the log is listed in a new panel, and the old one is released.
+                   Dim log As Panel = Ui.FormOf(Of Listener)().Controls.OfType(Of Panel).Last()
                    menu.TStartBut.PerformClick()
+                   Assert.True(log.IsDisposed)
                    Using device As New TcpClient("127.0.0.1", port)
                        Assert.Equal("<<Please say your user name>>", Answer(device))
                        device.GetStream().Write(System.Text.Encoding.ASCII.GetBytes("nobody" & vbCrLf), 0, 8)
@@ -64,7 +67,7 @@ Public Class TrainingTests
                        device.GetStream().Write(System.Text.Encoding.ASCII.GetBytes("mario" & vbCrLf), 0, 7)
                        Assert.Equal("<<$TRAIBmario|mario||3|enter\tab$>>", Answer(device))
                        device.GetStream().Write(System.Text.Encoding.ASCII.GetBytes("END" & vbCrLf), 0, 5)
-                       Assert.Equal("Training completed", Answer(device))
+                       Assert.Equal("<<Training completed>>", Answer(device))
                    End Using
                    menu.TStopBut.PerformClick()
                    manage.init()
@@ -107,5 +110,29 @@ Public Class TrainingTests
                 Assert.Equal("Training.bnf|Training.lcf", cmd.ExecuteScalar())
             End Using
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompilingStopsOnCancelOrAMissingGrammarAndStartReportsAMissingDatabase()
+        Dim ini As String = Ui.CopyOfDefaults("StopPlant")
+        Dim folder As String = Path.GetDirectoryName(ini)
+        Ui.Run(Sub(menu)
+                   Ui.DropFile(menu, ini)
+                   MakeGroup(menu)
+                   menu.TServerBut.PerformClick()
+                   Dim listener As Listener = Ui.FormOf(Of Listener)()
+                   File.Delete(Path.Combine(folder, "default_eng.bnf"))
+                   Ui.Click(listener.VistaButton6)
+                   File.WriteAllText(Path.Combine(folder, "Training.bnf"), "")
+                   Ui.Answers.Enqueue("Cancel")
+                   Ui.Click(listener.VistaButton6)
+                   File.Delete(RibbonMenu.PathVoCEdb)
+                   menu.TStartBut.PerformClick()
+                   Assert.Equal({"Group StopPlant saved.", "Error loading " & Path.Combine(folder, "default_eng.bnf"),
+                                 Path.Combine(folder, "Training.bnf") & " already exist. Do you want overwrite it?", "Error loading vo-CEdb.mdb"}, Ui.Messages.ToArray())
+                   Assert.False(Link.Started)
+               End Sub)
+        Assert.False(File.Exists(Path.Combine(folder, "Training.lcf")))
+        Assert.Equal("", File.ReadAllText(Path.Combine(folder, "Training.bnf")))
     End Sub
 End Class
