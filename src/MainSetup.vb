@@ -80,9 +80,8 @@ Public Class MainSetup
             Dim TagName As String = TextVolume.Tag.substring(start + 1, TextVolume.Tag.Length - start - 1)
 
             If TextVolume.Text <> "" Then
-                If IsNumeric(TextVolume.Text) Then
-                    ' A value such as "5.5" passes IsNumeric, but Convert.ToInt64 throws on it.
-                    ' The Catch then shows the exception message instead of the range warning.
+                ' Only whole numbers pass: a value such as "5.5" is refused as not a number.
+                If Long.TryParse(TextVolume.Text, Nothing) Then
                     If HScrollVolume.Minimum <= Convert.ToInt64(TextVolume.Text) And Convert.ToInt64(TextVolume.Text) <= Maximum Then
                         HScrollVolume.Value = Convert.ToInt64(TextVolume.Text)
                     Else
@@ -105,9 +104,10 @@ Public Class MainSetup
                 End If
             Else
                 ' Moving the slider to its minimum must not put that minimum back into the empty
-                ' box.
+                ' box. The update is re-armed after it, whether or not the slider moved.
                 reset = False
                 HScrollVolume.Value = HScrollVolume.Minimum
+                reset = True
             End If
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, ex.Message)
@@ -134,7 +134,7 @@ Public Class MainSetup
             Dim TagName As String = TextBatterylevel.Tag.substring(start + 1, TextBatterylevel.Tag.Length - start - 1)
 
             If TextBatterylevel.Text <> "" Then
-                If IsNumeric(TextBatterylevel.Text) Then
+                If Long.TryParse(TextBatterylevel.Text, Nothing) Then
                     If HScrollBatterylevel.Minimum <= Convert.ToInt64(TextBatterylevel.Text) And Convert.ToInt64(TextBatterylevel.Text) <= Maximum Then
                         HScrollBatterylevel.Value = Convert.ToInt64(TextBatterylevel.Text)
                     Else
@@ -156,6 +156,7 @@ Public Class MainSetup
             Else
                 reset = False
                 HScrollBatterylevel.Value = HScrollBatterylevel.Minimum
+                reset = True
             End If
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, ex.Message)
@@ -181,7 +182,7 @@ Public Class MainSetup
             Dim TagName As String = TextRate.Tag.substring(start + 1, TextRate.Tag.Length - start - 1)
 
             If TextRate.Text <> "" Then
-                If IsNumeric(TextRate.Text) Then
+                If Long.TryParse(TextRate.Text, Nothing) Then
                     If HScrollRate.Minimum <= Convert.ToInt64(TextRate.Text) And Convert.ToInt64(TextRate.Text) <= Maximum Then
                         HScrollRate.Value = Convert.ToInt64(TextRate.Text)
                     Else
@@ -203,6 +204,7 @@ Public Class MainSetup
             Else
                 reset = False
                 HScrollRate.Value = HScrollRate.Minimum
+                reset = True
             End If
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, ex.Message)
@@ -244,12 +246,11 @@ Public Class MainSetup
             If EngineControlli.EngConState Then
                 TTSTxt.Text = ""
                 If TTSModTxt.Text <> "" Then
-                    ' Expects a length that is a multiple of 3. Codes are read back with
-                    ' ConvertFromUtf32 while they were written with Asc, so only codes below 128
-                    ' are certain to round-trip unchanged.
-                    Dim len As Integer = TTSModTxt.Text.Length / 3
+                    ' Reads whole groups of three digits; an incomplete last group is left out.
+                    ' Codes are read back with Chr, the reverse of the Asc they were written with.
+                    Dim len As Integer = TTSModTxt.Text.Length \ 3
                     For i As Integer = 0 To len - 1
-                        TTSTxt.Text = TTSTxt.Text & Char.ConvertFromUtf32(CInt(TTSModTxt.Text.Substring(i * 3, 3)))
+                        TTSTxt.Text = TTSTxt.Text & Chr(CInt(TTSModTxt.Text.Substring(i * 3, 3)))
                     Next
                 Else
                     TTSTxt.Text = ""
@@ -298,9 +299,9 @@ Public Class MainSetup
                         StartTagTxt.Text = Utility.getStringFromEDBC(StartTagModTxt.Text)
                     Else
                         ' For "065066", len is 2, giving "A" then "B".
-                        Dim len As Integer = StartTagModTxt.Text.Length / 3
+                        Dim len As Integer = StartTagModTxt.Text.Length \ 3
                         For i As Integer = 0 To len - 1
-                            StartTagTxt.Text = StartTagTxt.Text & Char.ConvertFromUtf32(CInt(StartTagModTxt.Text.Substring(i * 3, 3)))
+                            StartTagTxt.Text = StartTagTxt.Text & Chr(CInt(StartTagModTxt.Text.Substring(i * 3, 3)))
                         Next
                     End If
                 Else
@@ -344,9 +345,9 @@ Public Class MainSetup
                     If CheckEBCDIC.Checked Then
                         EndTagTxt.Text = Utility.getStringFromEDBC(EndTagModTxt.Text)
                     Else
-                        Dim len As Integer = EndTagModTxt.Text.Length / 3
+                        Dim len As Integer = EndTagModTxt.Text.Length \ 3
                         For i As Integer = 0 To len - 1
-                            EndTagTxt.Text = EndTagTxt.Text & Char.ConvertFromUtf32(CInt(EndTagModTxt.Text.Substring(i * 3, 3)))
+                            EndTagTxt.Text = EndTagTxt.Text & Chr(CInt(EndTagModTxt.Text.Substring(i * 3, 3)))
                         Next
                     End If
                 Else
@@ -373,8 +374,7 @@ Public Class MainSetup
                 ' IsNumeric also accepts decimals, separators and signs, so ".", "," and "-" are
                 ' rejected here to allow only whole numbers from 0 to 6.
                 If IsNumeric(sender.text) And Not sender.text.contains(".") And Not sender.text.contains(",") And Not sender.text.contains("-") Then
-                    ' A number too large for CInt throws, and the empty Catch leaves the text
-                    ' unchanged.
+                    ' A number too large for CInt throws, and the Catch refuses it as well.
                     If CInt(sender.text) < 0 Or CInt(sender.text) > 6 Then
                         NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Only values between 0 and 6 are allowed.")
                         ' Writing "0" fires TextChanged again, and "0" passes.
@@ -386,6 +386,8 @@ Public Class MainSetup
                 End If
             End If
         Catch
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Only values between 0 and 6 are allowed.")
+            sender.text = "0"
         End Try
     End Sub
 
@@ -404,6 +406,8 @@ Public Class MainSetup
                 End If
             End If
         Catch
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Only values between 0 and 6 are allowed.")
+            sender.text = "0"
         End Try
     End Sub
   End Class

@@ -20,14 +20,14 @@ Public Class Regxeles
 
     ''' <summary>
     ''' Removes only the first rule whose Nameregexp matches. The loop is left straight after
-    ''' Remove, so the enumerator never moves over the changed list.
+    ''' Remove, so the enumerator never moves over the changed list. True when a rule was removed.
     ''' </summary>
     Public Function RemoveItem(ByVal Nome As String) As Boolean
 
         For Each elem As Regxele In mItems
             If elem.Nameregexp.ToUpper = Nome.ToUpper Then
                 mItems.Remove(elem)
-                Return False
+                Return True
             End If
         Next
         Return False

@@ -19,14 +19,14 @@ Public Class Remapeles
 
     ''' <summary>
     ''' Removes only the first entry whose WordFrom matches. The loop is left straight after Remove,
-    ''' so the enumerator never moves over the changed list.
+    ''' so the enumerator never moves over the changed list. True when an entry was removed.
     ''' </summary>
     Public Function RemoveItem(ByVal Nome As String) As Boolean
 
         For Each elem As Remapele In mItems
             If elem.WordFrom.ToUpper = Nome.ToUpper Then
                 mItems.Remove(elem)
-                Return False
+                Return True
             End If
         Next
         Return False

@@ -19,6 +19,8 @@ Public Class Remapping
     ''' Filler label drawn between an edited row's WordTo and its icons.
     ''' </summary>
     Private gradino As Label
+    ''' <summary>The tooltips of the rows, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
 
     Private Sub Remapping_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
@@ -125,7 +127,9 @@ Public Class Remapping
             Me.Controls.Remove(pannello)
         End If
 
+        Dim vecchio As Panel = pannello
         pannello = New Panel()
+        suggerimenti.RemoveAll()
 
         gradino = New Label
 
@@ -249,7 +253,7 @@ Public Class Remapping
             spec(i).Top = ad + pa * i
             spec(i).Tag = i.ToString
             spec(i).Visible = False
-            Dim toolTipsk As New System.Windows.Forms.ToolTip
+            Dim toolTipsk As System.Windows.Forms.ToolTip = suggerimenti
             toolTipsk.SetToolTip(spec(i), "Insert Special Key")
             AddHandler spec(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler spec(i).MouseLeave, AddressOf Txt_MouseLeave
@@ -269,7 +273,7 @@ Public Class Remapping
             del(i).Top = ad + pa * i
             del(i).Tag = i.ToString
             del(i).Visible = False
-            Dim toolTip1 As New System.Windows.Forms.ToolTip
+            Dim toolTip1 As System.Windows.Forms.ToolTip = suggerimenti
             toolTip1.SetToolTip(del(i), "Delete")
             AddHandler del(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler del(i).MouseLeave, AddressOf Txt_MouseLeave
@@ -289,9 +293,11 @@ Public Class Remapping
         IconOpen.Height = 20
         IconOpen.Width = 28
         IconOpen.BackColor = Color.Transparent
-        Dim toolTipop As New System.Windows.Forms.ToolTip
+        Dim toolTipop As System.Windows.Forms.ToolTip = suggerimenti
         toolTipop.SetToolTip(IconOpen, "New")
         pannello.Controls.Add(IconOpen)
+        ' The New icon now stands in the new panel, so the old one is released with its rows.
+        If vecchio IsNot Nothing Then vecchio.Dispose()
 
         Dim labbox As New Label
         labbox.BorderStyle = BorderStyle.None
@@ -478,11 +484,9 @@ Public Class Remapping
     Private Sub iconDel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         cambiaStatoProgetto(sender, e)
         If Not String.IsNullOrEmpty(sender.tag) Then
-            Dim fild As Remapvalues
-            fild = CType(table(int32.Parse(sender.tag())), Remapvalues)
-            ' Removes by WordFrom text, then rebuilds the panel so row indices and Tags are
-            ' renumbered from zero.
-            remapitems.RemoveItem(fild.WordFrom.Text)
+            ' Removes the clicked row by its index, whatever its text, then rebuilds the panel so
+            ' row indices and Tags are renumbered from zero.
+            remapitems.Items.RemoveAt(int32.Parse(sender.tag()))
         End If
 
         Me.Controls.Remove(pannello)
@@ -571,6 +575,13 @@ Public Class Remapping
         primo.WordToIsSaved = False
         z = int32.Parse(sender.tag)
         If e.keycode = Keys.Enter Then
+            ' The word typed first must not repeat another row's either.
+            For i As Integer = 0 To remapitems.Items.Count - 1
+                If i <> sender.tag AndAlso remapitems.Items(i).WordFrom = UCase(primo.WordFrom.Text) Then
+                    NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Remapping of " & UCase(primo.WordFrom.Text) & " already exists. Delete and retry")
+                    Exit Sub
+                End If
+            Next
             If primo.wordFrom.Text <> "" Then
 
                 sender.BorderStyle = BorderStyle.None
@@ -593,10 +604,9 @@ Public Class Remapping
         app.wordto.Text = app.wordto.Text.ToUpper
         For i As Integer = 1 To Len(app.WordTo.Text)
             If (Mid(app.wordto.Text, i, 1)) <> ")" And (Mid(app.wordto.Text, i, 1)) <> "(" And (Mid(app.wordto.Text, i, 1)) <> "_" Then
-                ' Only character codes 58 to 64 are rejected, for example ':' or '@'. Other
-                ' symbols pass this check, and the exemption for '(', ')' and '_' changes nothing
-                ' because their codes are outside that range.
-                If Asc(Mid(app.wordto.Text, i, 1)) < 65 And Asc(Mid(app.wordto.Text, i, 1)) > 57 Then
+                ' Apart from '(', ')' and '_' of the key names, every character that is not a
+                ' letter or a digit is rejected, for example ':', '@' or '-'.
+                If Not Char.IsLetterOrDigit(CChar(Mid(app.wordto.Text, i, 1))) Then
                     NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, _
                     NorderenMsgBox.Stile.OnlyOk, "Only letters or numbers are allowed for the remapping!")
                     Exit Sub
@@ -632,7 +642,8 @@ Public Class Remapping
             If Right(sender.Text, 1) = ")" Then
                 ' Backspace or Delete on a closing ')' removes the whole trailing "(...)" token,
                 ' so "HELLO(ENTER)" becomes "HELLO". If no '(' is found, the loop empties the
-                ' text.
+                ' text. The key itself is then dropped, so it deletes nothing more.
+                e.SuppressKeyPress = True
                 While Len(sender.Text) > 0
 
                     sender.Text = Left(sender.Text, Len(sender.Text) - 1)

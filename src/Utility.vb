@@ -282,9 +282,9 @@ Public Class Utility
         Dim strhexval As String
         For i As Integer = 1 To Len(asciiString)
             iVal = Asc(Mid(asciiString, i, 1))
-            ' Hex gives uppercase digits without leading zeros, and the table match is an exact
-            ' string comparison.
-            hCode = Hex(iVal)
+            ' Hex gives uppercase digits without leading zeros, so codes below 16 are padded to
+            ' the two digits of the table entries; the match is an exact string comparison.
+            hCode = Hex(iVal).PadLeft(2, "0"c)
             ' The search starts at 1, so entry 0 is never matched. It does not stop at a hit, so
             ' every matching index is appended.
             For hexVal = 1 To 255
@@ -313,7 +313,7 @@ Public Class Utility
         Dim strhexval As String
         For i As Integer = 1 To Len(asciiString)
             iVal = Asc(Mid(asciiString, i, 1))
-            hCode = Hex(iVal)
+            hCode = Hex(iVal).PadLeft(2, "0"c)
             For hexVal = 1 To 255
                 If E2A(hexVal) = hCode Then
                     strhexval = CStr(hexVal)

@@ -278,9 +278,9 @@ Public Class UtilityRemapping
 					val = CInt("&hA2")
 				Case "VK_RCONTROL"
 					val = CInt("&hA3")
-				Case "VK_RMENU"
-					val = CInt("&hA4")
 				Case "VK_LMENU"
+					val = CInt("&hA4")
+				Case "VK_RMENU"
 					val = CInt("&hA5")
 			End Select
 
@@ -536,6 +536,8 @@ Public Class UtilityRemapping
 				val = "(VK_F11)"
 			Case CInt("&h7B")	'    7B 	F12 key
 				val = "(VK_F12)"
+			Case CInt("&h7C") To CInt("&h87")	'    7C-87 	F13 to F24 keys
+				val = "(VK_F" & (stringa - CInt("&h6F")) & ")"
 			Case CInt("&h90")	'    90 	NUM LOCK key
 				val = "(VK_NUMLOCK)"
 			Case CInt("&h91")	'    91 	SCROLL LOCK key
@@ -548,10 +550,10 @@ Public Class UtilityRemapping
 				val = "(VK_LCONTROL)"
 			Case CInt("&hA3")	'    A3 	Right CONTROL key
 				val = "(VK_RCONTROL)"
-			Case CInt("&hA4")
-				val = "(VK_RMENU)"
-			Case CInt("&hA5")
+			Case CInt("&hA4")	'    A4 	Left ALT key
 				val = "(VK_LMENU)"
+			Case CInt("&hA5")	'    A5 	Right ALT key
+				val = "(VK_RMENU)"
 		End Select
 
 		Return val

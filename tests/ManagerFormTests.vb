@@ -66,8 +66,12 @@ Public Class ManagerFormTests
                    main.CheckEBCDIC.Checked = True
                    main.EndTagTxt.Text = "<A"
                    Assert.Equal("076193", main.EndTagModTxt.Text)
+                   ' A control character has its code too.
+                   main.EndTagTxt.Text = "<" & vbTab
+                   Assert.Equal("076005", main.EndTagModTxt.Text)
                End Sub)
         Assert.Equal("<A", Utility.getStringFromEDBC("076193"))
+        Assert.Equal("L" & Chr(5), Utility.A2E("<" & vbTab))
     End Sub
 
     <Fact>
@@ -84,13 +88,35 @@ Public Class ManagerFormTests
                    Ui.TypeAndPress(pair(0), "")
                    pair(1).Text = "A:B"
                    Ui.TypeAndPress(pair(0), "colon")
+                   ' A repeated word is refused too when the pair is confirmed from its second box.
+                   Ui.TypeAndPress(pair(0), "tab", Keys.Tab)
+                   Ui.TypeAndPress(pair(1), "X")
                    Assert.Equal({"Remapping of ENTER already exists. Delete and retry", "Insert the word to remap",
-                                 "Only letters or numbers are allowed for the remapping!"}, Ui.Messages.ToArray())
+                                 "Only letters or numbers are allowed for the remapping!", "Remapping of TAB already exists. Delete and retry"}, Ui.Messages.ToArray())
                    ' The refused row stays unconfirmed, so Save refuses and names it.
                    Assert.NotEmpty(remapping.CheckSaved())
                End Sub)
         Assert.Equal("GO-072009#", UtilityRemapping.CheckValue("GO", "H(VK_TAB)(ADDENTER)"))
         Assert.Equal("H(VK_TAB)(ADDENTER)", UtilityRemapping.SetupWords("072009#"))
+        ' Left Alt is A4 (164), right Alt A5 (165), both ways.
+        Assert.Equal("ALT-164165", UtilityRemapping.CheckValue("ALT", "(VK_LMENU)(VK_RMENU)"))
+        Assert.Equal("(VK_LMENU)(VK_RMENU)", UtilityRemapping.SetupWords("164165"))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheRowClickedEvenWhileItsWordIsBeingEdited()
+        Dim ini As String = Ui.CopyOfDefaults("DeletePairPlant")
+        Ui.Run(Sub(menu)
+                   Ui.DropFile(menu, ini)
+                   Dim remapping As Remapping = RibbonMenu.FormRemapping
+                   Ui.TypeAndPress(Ui.RowBoxes(remapping, 0)(0), "ENTERX", Keys.X)
+                   Ui.Click(remapping.Controls.OfType(Of Panel).SelectMany(Function(p) p.Controls.OfType(Of PictureBox)).
+                            First(Function(p) p.Image Is remapping.IconDel.Image AndAlso CStr(p.Tag) = "0"))
+                   Save(menu)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+        Assert.Equal("TAB-009", Ui.IniValue(ini, "WORD1"))
+        Assert.DoesNotContain(File.ReadAllLines(ini), Function(l) l.StartsWith("WORD2="))
     End Sub
 
     <Fact>
