@@ -36,6 +36,8 @@ Public Class ComboIcon
         imgSize = _ImageList.ImageSize
         Dim bounds As New Rectangle
         bounds = e.Bounds
+        ' One brush for the item, released once it is drawn.
+        Dim pennello As New SolidBrush(e.ForeColor)
 
         Try
             ' Items that are not ComboBoxIconItem throw here and are drawn as plain text by the
@@ -45,18 +47,19 @@ Public Class ComboIcon
             If item.ImageIndex <> -1 Then ' TEST IF ITEM HAS AN IMAGE OR NOT
                 ImageList.Draw(e.Graphics, bounds.Left, bounds.Top, item.ImageIndex)
                 ' Text is shifted right by the image width so it does not overlap the icon.
-                e.Graphics.DrawString(item.Text, e.Font, New SolidBrush(e.ForeColor), bounds.Left + imgSize.Width, bounds.Top)
+                e.Graphics.DrawString(item.Text, e.Font, pennello, bounds.Left + imgSize.Width, bounds.Top)
             Else
-                e.Graphics.DrawString(item.Text, e.Font, New SolidBrush(e.ForeColor), bounds.Left, bounds.Top)
+                e.Graphics.DrawString(item.Text, e.Font, pennello, bounds.Left, bounds.Top)
             End If
 
         Catch ex As Exception ' THE DEFAULT DRAWING BEHAVIOUR (ESPECIALLY TO MAKE THE DESIGN VIEW WORK)
             If Not e.Index = -1 Then
-                e.Graphics.DrawString(Items(e.Index).ToString, e.Font, New SolidBrush(e.ForeColor), bounds.Left, bounds.Top)
+                e.Graphics.DrawString(Items(e.Index).ToString, e.Font, pennello, bounds.Left, bounds.Top)
             Else
-                e.Graphics.DrawString(Text, e.Font, New SolidBrush(e.ForeColor), bounds.Left, bounds.Top)
+                e.Graphics.DrawString(Text, e.Font, pennello, bounds.Left, bounds.Top)
             End If
         End Try
+        pennello.Dispose()
         ' Called last, so DrawItem handlers draw on top of this output.
         MyBase.OnDrawItem(e)
     End Sub

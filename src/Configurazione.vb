@@ -126,6 +126,8 @@ Public Class Configurazione
                         ElseIf Line.Contains("=") = False Then
                             Nome = Trim(Line)
                             Valore = ""
+                            ' Before any header, the name goes to a group as a name with a value does.
+                            If oCurrentGroup Is Nothing Then oCurrentGroup = AggiungiGruppo(If(Nome.Contains("LICENCE"), "[LICENCE]", "[UNKNOWN]"), type)
                             AggiungiItem(oCurrentGroup, Nome, Valore, type)
                         Else
                             ' Splits at the first "=", so "KEY = a=b" gives name "KEY" and value
@@ -151,6 +153,8 @@ Public Class Configurazione
                     End If
                 End While
             Catch ex As Exception
+                ' A file that cannot be read to its end is not taken as loaded: the caller reports it.
+                Throw
             Finally
                 r.Close()
             End Try

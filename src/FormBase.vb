@@ -93,6 +93,7 @@ Public Class FormBase
                 RibbonMenu.FormViewLog.OpenLogFilePress()
             End If
         Catch ex As Exception
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error opening the dropped file. " & ex.Message)
         End Try
 
     End Sub

@@ -1,4 +1,6 @@
 Public Class Grammar
+    ''' <summary>The tooltips that init gives the controls, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
 
     Private Sub Grammar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         init()
@@ -26,7 +28,7 @@ Public Class Grammar
                     ' text, such as the text boxes, never get one.
                     If Not String.IsNullOrEmpty(k.Text) Then
                         If k.Text = r.Grammar.Items(i).name Then
-                            Dim myToolTip As New ToolTip
+                            Dim myToolTip As ToolTip = suggerimenti
                             myToolTip.SetToolTip(k, r.Grammar.Items(i).tooltip)
                         End If
                     End If

@@ -1,4 +1,6 @@
 Public Class LanguageTrain
+    ''' <summary>The tooltips that init gives the controls, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
 
 #Region "Initialize aspect and behaviors"
 
@@ -12,7 +14,7 @@ Public Class LanguageTrain
                         ' Labels whose Text is an item name get that item's tooltip, and controls
                         ' whose Tag is the name get its description as their text.
                         If ctrl.Text = Settings.language.Items(i).name Then
-                            Dim infotip As New ToolTip
+                            Dim infotip As ToolTip = suggerimenti
                             infotip.SetToolTip(ctrl, Settings.language.Items(i).tooltip)
                         End If
                     End If

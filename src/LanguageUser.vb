@@ -1,6 +1,8 @@
 Imports System.Windows.Forms
 
 Public Class LanguageUser : Inherits FormBase
+    ''' <summary>The tooltips that init gives the controls, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
     Private Sub Language_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         init()
     End Sub
@@ -18,7 +20,7 @@ Public Class LanguageUser : Inherits FormBase
                 For Each ctrl As Control In Me.Controls
                     If Not String.IsNullOrEmpty(ctrl.Text) Then
                         If ctrl.Text = RootXML.language.Items.Item(i).name Then
-                            Dim tp As New ToolTip
+                            Dim tp As ToolTip = suggerimenti
                             tp.SetToolTip(ctrl, RootXML.language.Items.Item(i).tooltip)
                         End If
                     End If

@@ -1,5 +1,7 @@
 Public Class LanguageVoip
     Inherits FormBase
+    ''' <summary>The tooltips that init gives the controls, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
 
     Private Sub LanguageVoip_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -21,7 +23,7 @@ Public Class LanguageVoip
                     If Not String.IsNullOrEmpty(c.Text) Then
                         ' Aggiunge Tooltip al control
                         If c.Text = strtemp.language.Items(t).name Then
-                            Dim tooltip1 As New ToolTip
+                            Dim tooltip1 As ToolTip = suggerimenti
                             tooltip1.SetToolTip(c, strtemp.language.Items(t).tooltip)
                         End If
                     End If

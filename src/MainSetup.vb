@@ -1,4 +1,6 @@
 Public Class MainSetup
+    ''' <summary>The tooltips that init gives the controls, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
     ''' <summary>
     ''' The scroll bar's highest value a user can reach is Maximum - LargeChange + 1. With the
     ''' default LargeChange of 10, a Maximum of 100 + 9 = 109 gives a top of 109 - 10 + 1 = 100,
@@ -51,8 +53,8 @@ Public Class MainSetup
                 For Each ctl As Control In Me.Controls
                     If Not String.IsNullOrEmpty(ctl.Text) Then
                         If ctl.Text = obj.MainSetup.Items(i).name Then
-                            ' A new ToolTip is created for each match.
-                            Dim tp As New ToolTip()
+                            ' One ToolTip serves every match, and every init.
+                            Dim tp As ToolTip = suggerimenti
                             tp.SetToolTip(ctl, obj.MainSetup.Items(i).tooltip)
                         End If
                     End If

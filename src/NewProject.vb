@@ -90,16 +90,18 @@ Public Class NewProject
             Pextab.MoveNext()
         Loop
         Pextab.Close()
+        MyConn.Close()
 
         PrjNameTxt.Text = ""
         MyCombo = New ComboIcon()
         MyCombo.ImageList = ImageList
 
+        ' The ImageList holds the flags in the order of the language codes, so a language's icon
+        ' is the position of its code among them, whatever the order of the query result.
+        Dim codici As New List(Of String)(lantb.Keys.Cast(Of String))
+        codici.Sort()
         For i = 0 To languages.Count - 1
-            ' The icon index is the item's position in the query result, not its code. The flag
-            ' only matches when the rows come back in the same order as the ImageList images.
-            ' Skipping "ROR" shifts every later position by one.
-            MyCombo.Items.Add(New ComboBoxIconItem(languages.Item(i).ToString(), i))
+            MyCombo.Items.Add(New ComboBoxIconItem(languages.Item(i).ToString(), codici.IndexOf(languages.Item(i).Substring(0, 3))))
         Next
 
         Me.Controls.Add(MyCombo)
@@ -155,6 +157,7 @@ Public Class NewProject
 #Region "AfterNodeSelect"
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As CShItem) Handles ExpTree.ExpTreeNodeSelected
         Try
+            dirPath = pathName
             Dim myFolders As New ArrayList
             Dim myFiles As New ArrayList
 
@@ -258,7 +261,8 @@ Public Class NewProject
 #Region "TextBox1_KeyDown"
     Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FolderTxt.KeyDown
         If e.KeyCode = Keys.Enter Then
-            dirPath = FolderTxt.Text
+            ' The box may show the folder shortened with "\...\": the folder selected is kept then.
+            If Not FolderTxt.Text.Contains("\...\") Then dirPath = FolderTxt.Text
             If Directory.Exists(dirPath) Then
                 ExpTree.ExpandANode(dirPath)
             Else
@@ -375,7 +379,8 @@ Public Class NewProject
         End If
     End Sub
 
-    Private Sub FolderTxt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FolderTxt.KeyDown
+    ''' <summary>The same as TextBox1_KeyDown, which alone handles the box's keys.</summary>
+    Private Sub FolderTxt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.Enter Then
             dirPath = FolderTxt.Text
             If Directory.Exists(dirPath) Then

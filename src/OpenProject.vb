@@ -101,6 +101,7 @@ Public Class OpenProject
     End Sub
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As ExpTreeLib.CShItem) Handles ExpTree.ExpTreeNodeSelected
         Try
+            directory = pathName
             Dim al As New ArrayList 'uses ArrayList.AddRange to merge sorted subsets
             Dim filesAL As New ArrayList
             ' For My Computer only GetDirectories is called, so no files are listed there.
@@ -229,7 +230,8 @@ Public Class OpenProject
     End Sub
     Private Sub FolderTxt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FolderTxt.KeyDown
         If e.KeyCode = Keys.Enter Then
-            directory = FolderTxt.Text
+            ' The box may show the folder shortened with "\...\": the folder selected is kept then.
+            If Not FolderTxt.Text.Contains("\...\") Then directory = FolderTxt.Text
             ' A typed path that does not exist only raises a warning, and the tree stays where it
             ' was.
             If IO.Directory.Exists(directory) Then
@@ -281,9 +283,8 @@ Public Class OpenProject
                         ' characters is what admits "*.log.old" files. A file is refused only when
                         ' both tests fail.
                         If ext.ToLower <> ".log" Then log1 = True
-                        If myCSI.Path.Length > 8 Then
-                            If myCSI.Path.Substring(myCSI.Path.Length - 8, 8).ToLower <> ".log.old" Then log2 = True
-                        End If
+                        ' A path too short to end in ".log.old" fails that test too.
+                        If myCSI.Path.Length <= 8 OrElse myCSI.Path.Substring(myCSI.Path.Length - 8, 8).ToLower <> ".log.old" Then log2 = True
                         If log1 And log2 Then
                             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Unable to open file " & myCSI.Path & "." & vbCrLf & "Only '*.log' and '*.log.old' files are allowed.")
                             Exit Sub

@@ -130,6 +130,7 @@ Public Class SaveProject
 
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As CShItem) Handles ExpTree.ExpTreeNodeSelected
         Try
+            directory = pathName
             Dim dirs As New ArrayList
             Dim files As New ArrayList
             ' Under My Computer only directories (drives) are listed, never files.
@@ -219,7 +220,8 @@ Public Class SaveProject
         If e.KeyCode = Keys.Enter Then
             ' Only navigates the tree. The saved path is taken from the tree selection, not from
             ' this text.
-            directory = FolderTxt.Text
+            ' The box may show the folder shortened with "\...\": the folder selected is kept then.
+            If Not FolderTxt.Text.Contains("\...\") Then directory = FolderTxt.Text
             If IO.Directory.Exists(directory) Then
                 ExpTree.ExpandANode(directory)
             Else

@@ -338,6 +338,8 @@ Public Class UtilityRibbonMenu
     Public Function SaveAsPrj() As Boolean
         Dim ris As Boolean = False
         If RibbonMenu.PrjOpened Then
+            ' The project's path before Save as, put back when the save fails.
+            Dim vecchio As String() = {mFileINI, Directory, mNomeProgetto}
             Try
                 If Not WarningNotSaved() Then Return False
                 SaveProject.SaveType = SaveProject.TipoSalvataggio.IniFile
@@ -347,6 +349,7 @@ Public Class UtilityRibbonMenu
                 Dim fileInfo As String = ""
                 ' The new path is set before SavePrj so that the ini is written into the new
                 ' folder. mOldDirectory still points at the previous folder for the copy below.
+                ' If anything fails, the old path is put back below.
                 mFileINI = System.IO.Path.Combine(SaveProject.OutDir, "vo-CE.ini")
                 Directory = SaveProject.OutDir
                 mNomeProgetto = System.IO.Path.GetFileName(mFileINI)
@@ -384,6 +387,14 @@ Public Class UtilityRibbonMenu
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error saving project. " & ex.Message)
                 ris = False
             End Try
+            If Not ris Then
+                ' Later saves go to the project the title shows, whose file may not hold what was
+                ' written to the new folder.
+                mFileINI = vecchio(0)
+                Directory = vecchio(1)
+                mNomeProgetto = vecchio(2)
+                RibbonMenu.PrjSaved = False
+            End If
         Else
             Return False
         End If
@@ -488,6 +499,8 @@ Public Class UtilityRibbonMenu
     ''' </summary>
     Private Sub CheckTypeIni()
         Dim iGruppo As itemsFileIni = Nothing
+        ' Each project is compared afresh.
+        IsDifferent = False
         ' Keep the project's own values as the original-value set before the working set is
         ' overwritten by the defaults below.
         For i As Integer = 0 To Configurazione.Instance.Items.Count - 1
@@ -509,8 +522,9 @@ Public Class UtilityRibbonMenu
         Configurazione.Instance.Inizializza(path_exe & "\defaultFiles\" & codeLang, "vo-CE.ini", "sistema")  'prendere file default del folder del prg
         ' Layouts are compared by position. A different item count in a group, or a different name
         ' at the same index, marks the project as older. Values are not compared.
+        ' A project with fewer groups than the defaults is older too.
         For i As Integer = 0 To Configurazione.Instance.Items.Count - 1
-            If Configurazione.Instance.Items(i).Items.Count <> Configurazione.Instance.ItemsOrig(i).Items.Count Then
+            If i >= Configurazione.Instance.ItemsOrig.Count OrElse Configurazione.Instance.Items(i).Items.Count <> Configurazione.Instance.ItemsOrig(i).Items.Count Then
                 IsDifferent = True
                 Exit For
             End If
@@ -638,15 +652,16 @@ Public Class UtilityRibbonMenu
     End Function
 
     ''' <summary>
-    ''' Fills each empty working value with the default at the same group and item index, e.g. an
-    ''' empty value whose default is "1" becomes "1". Non-empty values are left alone. Both sets
-    ''' must share the same order.
+    ''' Fills each empty working value with the default of the same name in the same group, e.g. an
+    ''' empty value whose default is "1" becomes "1". Non-empty values, and entries the defaults
+    ''' lack, are left alone.
     ''' </summary>
     Private Sub CheckDefault()
-        For i As Integer = 0 To Configurazione.Instance.ItemsOrig.Count - 1
+        For i As Integer = 0 To Configurazione.Instance.Items.Count - 1
             For j As Integer = 0 To Configurazione.Instance.Items(i).Items.Count - 1
-                If Configurazione.Instance.Items(i).Items(j).Valore = "" Then
-                    Configurazione.Instance.Items(i).Items(j).Valore = Configurazione.Instance.ItemsOrig(i).Items(j).Valore
+                Dim predefinito As itemFileIni = Configurazione.Instance.GetItem(Configurazione.Instance.Items(i).Gruppo, Configurazione.Instance.Items(i).Items(j).Nome, "originale")
+                If Configurazione.Instance.Items(i).Items(j).Valore = "" AndAlso predefinito IsNot Nothing Then
+                    Configurazione.Instance.Items(i).Items(j).Valore = predefinito.Valore
                 End If
             Next
         Next

@@ -142,6 +142,11 @@ Public Class ManagerFormTests
                    Ui.DropFile(menu, ini)
                    Assert.Equal({"Can not bind the following parameters: FOO, GO"}, Ui.Messages.ToArray())
                    Save(menu)
+                   ' A project of the current layout opened next is read as it is, its own [UNKNOWN] too.
+                   Dim current As String = Ui.CopyOfDefaults("CurrentPlant")
+                   File.AppendAllText(current, vbCrLf & "[UNKNOWN]" & vbCrLf & "FOO=1" & vbCrLf)
+                   Ui.DropFile(menu, current)
+                   Assert.Single(Ui.Messages)
                End Sub)
         Dim lines As String() = File.ReadAllLines(ini)
         Assert.Equal("33", Ui.IniValue(ini, "VOLUME"))
@@ -152,6 +157,23 @@ Public Class ManagerFormTests
         Assert.Equal({"REGEXP_X=^x$"}, group("[REGEX]"))
         Assert.Equal({"LICENCE1="}, group("[LICENCE]"))
         Assert.Equal({"FOO=1", "GO="}, group("[UNKNOWN]"))
+    End Sub
+
+    <Fact>
+    Public Sub AnIniLackingAGroupOrWithMoreEntriesThanTheDefaultsOpens()
+        Dim fewer As String = Ui.CopyOfDefaults("FewerPlant")
+        File.WriteAllLines(fewer, File.ReadAllLines(fewer).TakeWhile(Function(l) l <> "[LICENCE]"))
+        Dim more As String = Ui.CopyOfDefaults("MorePlant")
+        File.WriteAllText(more, File.ReadAllText(more).Replace("[REGEX]", "WORD3=" & vbCrLf & vbCrLf & "[REGEX]"))
+        Ui.Run(Sub(menu)
+                   Ui.DropFile(menu, fewer)
+                   Assert.Equal("vo-CE Tools - " & fewer, menu.Text)
+                   Ui.DropFile(menu, more)
+                   Assert.Equal("vo-CE Tools - " & more, menu.Text)
+                   Save(menu)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+        Assert.Equal("", Ui.IniValue(more, "WORD3"))
     End Sub
 
     <Fact>
@@ -168,6 +190,11 @@ Public Class ManagerFormTests
         Assert.Equal("1", conf.GetItem("[Main]", "other", "sistema").Valore)
         conf.WriteINIFile(Path.Combine(folder, "b.ini"))
         Assert.Equal({"[LICENCE]", "LICENCE2=x", "", "[MAIN]", "KEY=a=b", "ALONE=", "OTHER=1"}, File.ReadAllLines(Path.Combine(folder, "b.ini")))
+        ' A name alone before any group is kept like a name with a value, and the rest is read.
+        File.WriteAllText(Path.Combine(folder, "c.ini"), String.Join(vbCrLf, {"ORPHAN", "[MAIN]", "KEY=v"}))
+        conf.Inizializza(folder, "c.ini", "sistema")
+        Assert.Equal({"[UNKNOWN]", "[MAIN]"}, conf.Items.Select(Function(g) g.Gruppo).ToArray())
+        Assert.Equal("v", conf.GetItem("[MAIN]", "KEY", "sistema").Valore)
         conf.Items.Clear()
     End Sub
 

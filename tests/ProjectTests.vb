@@ -110,6 +110,30 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
+    Public Sub SaveAsThatFailsLeavesTheProjectWhereItWas()
+        Dim ini As String = Ui.CopyOfDefaults("StayPlant")
+        Dim copy As String = Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(ini)), "StayCopy")
+        ' A file of the name chosen stands where the new folder would be made.
+        File.WriteAllText(copy, "")
+        Ui.Run(Sub(menu)
+                   Ui.DropFile(menu, ini)
+                   Dim title As String = menu.Text
+                   RibbonMenu.FormMainSetup.TextRate.Text = "60"
+                   Ui.OnDialog(Of SaveProject)(Sub(f)
+                                                   f.ExpTree.ExpandANode(Path.GetDirectoryName(copy))
+                                                   f.PrjNameTxt.Text = "StayCopy"
+                                                   Ui.Click(f.SaveBut)
+                                               End Sub)
+                   Orb(menu, 3).PerformClick()
+                   Orb(menu, 2).PerformClick()
+                   Assert.Single(Ui.Messages)
+                   Assert.StartsWith("Error saving project. ", Ui.Messages(0))
+                   Assert.Equal(title, menu.Text)
+               End Sub)
+        Assert.Equal("60", Ui.IniValue(ini, "RATE"))
+    End Sub
+
+    <Fact>
     Public Sub CloseWithUnsavedChangesAsksAndNoKeepsTheProjectOpen()
         Dim ini As String = Ui.CopyOfDefaults("ClosePlant")
         Ui.Run(Sub(menu)
