@@ -87,6 +87,16 @@ Public Class ProjectTests
         Assert.Equal("75", Ui.IniValue(ini, "VOLUME"))
     End Sub
 
+    ''' <summary>Save as, choosing in the dialog the folder and the name of the path given.</summary>
+    Private Shared Sub SaveAs(ByVal menu As RibbonMenu, ByVal copy As String)
+        Ui.OnDialog(Of SaveProject)(Sub(f)
+                                        f.ExpTree.ExpandANode(Path.GetDirectoryName(copy))
+                                        f.PrjNameTxt.Text = Path.GetFileName(copy)
+                                        Ui.Click(f.SaveBut)
+                                    End Sub)
+        Orb(menu, 3).PerformClick()
+    End Sub
+
     <Fact>
     Public Sub SaveAsWritesTheProjectIntoANewFolderWithItsFiles()
         Dim ini As String = Ui.CopyOfDefaults("FirstPlant")
@@ -95,12 +105,7 @@ Public Class ProjectTests
         Ui.Run(Sub(menu)
                    Ui.DropFile(menu, ini)
                    RibbonMenu.FormMainSetup.TextRate.Text = "60"
-                   Ui.OnDialog(Of SaveProject)(Sub(f)
-                                                   f.ExpTree.ExpandANode(Path.GetDirectoryName(copy))
-                                                   f.PrjNameTxt.Text = "SecondPlant"
-                                                   Ui.Click(f.SaveBut)
-                                               End Sub)
-                   Orb(menu, 3).PerformClick()
+                   SaveAs(menu, copy)
                    Assert.Empty(Ui.Messages)
                    Assert.Equal("vo-CE Tools - " & Path.Combine(copy, "vo-CE.ini"), menu.Text)
                End Sub)
@@ -119,12 +124,7 @@ Public Class ProjectTests
                    Ui.DropFile(menu, ini)
                    Dim title As String = menu.Text
                    RibbonMenu.FormMainSetup.TextRate.Text = "60"
-                   Ui.OnDialog(Of SaveProject)(Sub(f)
-                                                   f.ExpTree.ExpandANode(Path.GetDirectoryName(copy))
-                                                   f.PrjNameTxt.Text = "StayCopy"
-                                                   Ui.Click(f.SaveBut)
-                                               End Sub)
-                   Orb(menu, 3).PerformClick()
+                   SaveAs(menu, copy)
                    Orb(menu, 2).PerformClick()
                    Assert.Single(Ui.Messages)
                    Assert.StartsWith("Error saving project. ", Ui.Messages(0))
