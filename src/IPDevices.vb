@@ -21,6 +21,8 @@ Public Class IPDevices
     ''' Dark strip shown beside a new, bordered row while the mouse is over it.
     ''' </summary>
     Private gradino As Label
+    ''' <summary>The tooltips of the rows, one for the whole form.</summary>
+    Private suggerimenti As New ToolTip
     ''' <summary>
     ''' Row index (Integer) to Mesvalues, rebuilt on every refresh_txt.
     ''' </summary>
@@ -84,7 +86,7 @@ Public Class IPDevices
         IPList.Items.Clear()
         DescList.Items.Clear()
 
-        setAndOpenCN()
+        If Not setAndOpenCN() Then Exit Sub
 
         rs.Open("SELECT * FROM IPINFORMATION")
         While Not rs.EOF
@@ -95,6 +97,7 @@ Public Class IPDevices
         End While
 
         rs.Close()
+        cn.Close()
 
         refresh_txt()
 
@@ -104,16 +107,17 @@ Public Class IPDevices
     ''' Setting, Openning database
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub setAndOpenCN()
+    Private Function setAndOpenCN() As Boolean
 
-        ' A new Recordset and Connection are made on every call, replacing the previous ones.
+        ' A new Recordset and Connection are made on every call, replacing the previous ones,
+        ' which their callers close once done.
         rs = New Recordset
         cn = New ADODB.Connection
 
         If Not IO.File.Exists(RibbonMenu.PathVoCEip) Then
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error loading vo-CEip.mdb")
-            ' Returns before opening cn; cmd keeps whatever value it had before.
-            Exit Sub
+            ' Returns before opening cn: the caller stops there.
+            Return False
         End If
 
         'carica i dati in memoria
@@ -122,8 +126,9 @@ Public Class IPDevices
         rs.ActiveConnection = cn
         cmd = New Command
         cmd.ActiveConnection = cn
+        Return True
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Refresh della pagina
@@ -160,7 +165,9 @@ Public Class IPDevices
             Me.Controls.Remove(pannello)
         End If
 
+        Dim vecchio As Panel = pannello
         pannello = New Panel
+        suggerimenti.RemoveAll()
         gradino = New Label()
         mTable = New Hashtable()
 
@@ -282,7 +289,7 @@ Public Class IPDevices
             icoCheck(z).Top = y + (i * z)
             icoCheck(z).Tag = z.ToString
             icoCheck(z).Visible = False
-            Dim ToolTip2 As New ToolTip()
+            Dim ToolTip2 As ToolTip = suggerimenti
             ToolTip2.SetToolTip(icoCheck(z), "Mark/Clear")
             AddHandler icoCheck(z).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler icoCheck(z).MouseLeave, AddressOf Txt_MouseLeave
@@ -302,7 +309,7 @@ Public Class IPDevices
             icoSelect(z).Top = y + (i * z)
             icoSelect(z).Tag = z.ToString
             icoSelect(z).Visible = False
-            Dim ToolTip4 As New ToolTip()
+            Dim ToolTip4 As ToolTip = suggerimenti
             ToolTip4.SetToolTip(icoSelect(z), "Select All/Deselect All")
             AddHandler icoSelect(z).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler icoSelect(z).MouseLeave, AddressOf Txt_MouseLeave
@@ -322,7 +329,7 @@ Public Class IPDevices
             icoDel(z).Top = y + (i * z)
             icoDel(z).Tag = z.ToString
             icoDel(z).Visible = False
-            Dim ToolTip3 As New ToolTip()
+            Dim ToolTip3 As ToolTip = suggerimenti
             ToolTip3.SetToolTip(icoDel(z), "Delete")
             AddHandler icoDel(z).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler icoDel(z).MouseLeave, AddressOf Txt_MouseLeave
@@ -346,11 +353,12 @@ Public Class IPDevices
         IconOpen.Height = 20
         IconOpen.Width = 28
         IconOpen.BackColor = Color.Transparent
-        Dim ToolTipApriItems As New ToolTip()
+        Dim ToolTipApriItems As ToolTip = suggerimenti
         ToolTipApriItems.SetToolTip(IconOpen, "New")
         ' Adding IconOpen to the new panel moves it out of the removed one, so it survives each
-        ' rebuild.
+        ' rebuild, and the removed one is released with its rows.
         pannello.Controls.Add(IconOpen)
+        If vecchio IsNot Nothing Then vecchio.Dispose()
 
         Dim lblIPDevice As New Label()
         lblIPDevice.BorderStyle = BorderStyle.None
@@ -753,7 +761,7 @@ Public Class IPDevices
     ''' <remarks></remarks>
     Private Sub UpdateDB()
 
-        setAndOpenCN()
+        If Not setAndOpenCN() Then Exit Sub
 
         ' Each save empties the table and writes back every row of IPList and DescList, so the
         ' stored data always mirrors the two lists, including a blank row just added.
@@ -773,6 +781,7 @@ Public Class IPDevices
 
             cmd.Execute()
         Next
+        cn.Close()
 
     End Sub
 
@@ -784,7 +793,7 @@ Public Class IPDevices
         Try
             ' Table is Nothing until the form has loaded, so nothing is checked before then.
             If Not Table Is Nothing Then
-                Dim list As New ListBox() : setAndOpenCN()
+                Dim list As New ListBox() : If Not setAndOpenCN() Then Exit Sub
 
                 rs.Open("SELECT * FROM IPINFORMATION")
                 While Not rs.EOF
@@ -792,6 +801,7 @@ Public Class IPDevices
                     rs.MoveNext()
                 End While
                 rs.Close()
+                cn.Close()
 
                 ' Only the row count is compared; a change that keeps the count the same does not
                 ' trigger a reload.

@@ -155,6 +155,7 @@ Public Class LogAcquire
                 End If
             Next i
         Catch ex As Exception
+            StatusBox1.Items.Insert(0, "Error connecting to the device " & DirectCast(sender, Winsock_Orcas.Winsock).RemoteHost & ". " & ex.Message)
         End Try
 
     End Sub

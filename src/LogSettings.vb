@@ -68,14 +68,16 @@ Public Class LogSettings
     End Sub
 
     Private Sub Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveBut.Click
+        ' A port is a whole number from 1 to 65535.
+        Dim porta As Integer
         Try
-            If Not IsNumeric(TxtLocPort.Text) Then
+            If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > 65535 Then
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Local Port: the format is incorrect.")
                 Exit Sub
             End If
 
 
-            If Not IsNumeric(TxtRemPort.Text) Then
+            If Not Integer.TryParse(TxtRemPort.Text, porta) OrElse porta < 1 OrElse porta > 65535 Then
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Remote Port: the format is incorrect.")
                 Exit Sub
             End If
@@ -89,7 +91,7 @@ Public Class LogSettings
             End If
 
             ' Reached only when all three fields pass; any failed check above returns with the
-            ' dialog still open.
+            ' dialog still open, and so does a failure to store them, which the Catch reports.
             Saved = True
             'Salvo le impostazioni come Shared Variable: verranno utilizzate dai componenti utilizzati
             'per la gestione delle comunicazioni da e verso i PDA
@@ -99,14 +101,18 @@ Public Class LogSettings
             ' Copies the address into the recent item so the serialization below stores it.
             item.folder = RemoteIP.ToString
 
-            SerializazionSupport.Serialize(RibbonMenu.dscobj)
+            If Not SerializazionSupport.Serialize(RibbonMenu.dscobj) Then Throw New IO.IOException(RibbonMenu.PathXML)
 
             Timer1.Enabled = True
-        Catch
+        Catch ex As Exception
+            Saved = False
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error saving the settings. " & ex.Message)
         End Try
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        ' The fade-out ends any fade-in still running, which would hold the form up.
+        Timer2.Enabled = False
         Me.Opacity -= 0.05
         ' Form.Opacity clamps values below 0 to 0, so this exact comparison is reached after about
         ' 20 ticks of 0.05.

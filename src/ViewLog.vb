@@ -329,6 +329,7 @@ Public Class ViewLog
                     lineItem.SubItems.Add(lstShadow.Items.Item(lstShadow.Items.Count - 1 - t).SubItems(1).Text)
                     lineItem.SubItems.Add(lstShadow.Items.Item(lstShadow.Items.Count - 1 - t).SubItems(2).Text)
                     lineItem.SubItems.Add(lstShadow.Items.Item(lstShadow.Items.Count - 1 - t).SubItems(3).Text)
+                    lineItem.SubItems.Add(lstShadow.Items.Item(lstShadow.Items.Count - 1 - t).SubItems(4).Text)
                     lstViewLog.Items.Insert(0, lineItem)
                 Next
                 lstShadow.Items.Clear()
@@ -804,6 +805,8 @@ Public Class ViewLog
             Else
                 itemLog.SubItems.Add(frase.ToString)
             End If
+            ' The text as received, which Play sends, as for the lines of a log file.
+            itemLog.SubItems.Add(frase.ToString)
             If ScrollList = True Then
                 lstViewLog.Items.Insert(0, itemLog)
                 listValue.Items.Insert(0, frase)

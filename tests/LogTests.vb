@@ -147,4 +147,22 @@ Public Class LogTests
                    ViewLog.AutoLog = False
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SettingsThatCannotBeStoredAreReportedAndNotTaken()
+        Ui.Run(Sub(menu)
+                   ' Settings that lack the remote address have nowhere to store it.
+                   RibbonMenu.dscobj.recent.Items.RemoveAll(Function(r) r.name = "IPRemoto")
+                   Ui.OnDialog(Of LogSettings)(Sub(f)
+                                                   f.TxtLocPort.Text = "2500"
+                                                   f.TxtRemIp.Text = "127.0.0.1"
+                                                   Ui.Click(f.SaveBut)
+                                                   Ui.Click(f.CancelBut)
+                                               End Sub)
+                   menu.LSettingsBut.PerformClick()
+                   Assert.Single(Ui.Messages)
+                   Assert.StartsWith("Error saving the settings. ", Ui.Messages(0))
+                   Assert.False(LogSettings.Saved)
+               End Sub)
+    End Sub
 End Class
