@@ -379,18 +379,6 @@ Public Class NewProject
         End If
     End Sub
 
-    ''' <summary>The same as TextBox1_KeyDown, which alone handles the box's keys.</summary>
-    Private Sub FolderTxt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        If e.KeyCode = Keys.Enter Then
-            dirPath = FolderTxt.Text
-            If Directory.Exists(dirPath) Then
-                ExpTree.ExpandANode(dirPath)
-            Else
-                NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "The path doesn't exist.")
-            End If
-        End If
-    End Sub
-
     Private Sub Folder_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderTxt.Enter
         CType(sender, TextBox).BackColor = Color.DarkGray
     End Sub

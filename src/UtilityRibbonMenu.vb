@@ -659,9 +659,9 @@ Public Class UtilityRibbonMenu
     Private Sub CheckDefault()
         For i As Integer = 0 To Configurazione.Instance.Items.Count - 1
             For j As Integer = 0 To Configurazione.Instance.Items(i).Items.Count - 1
-                Dim predefinito As itemFileIni = Configurazione.Instance.GetItem(Configurazione.Instance.Items(i).Gruppo, Configurazione.Instance.Items(i).Items(j).Nome, "originale")
-                If Configurazione.Instance.Items(i).Items(j).Valore = "" AndAlso predefinito IsNot Nothing Then
-                    Configurazione.Instance.Items(i).Items(j).Valore = predefinito.Valore
+                If Configurazione.Instance.Items(i).Items(j).Valore = "" Then
+                    Dim predefinito As itemFileIni = Configurazione.Instance.GetItem(Configurazione.Instance.Items(i).Gruppo, Configurazione.Instance.Items(i).Items(j).Nome, "originale")
+                    If predefinito IsNot Nothing Then Configurazione.Instance.Items(i).Items(j).Valore = predefinito.Valore
                 End If
             Next
         Next
