@@ -499,7 +499,7 @@ Public Class IPDevices
         CType(sender, TextBox).BackColor = Color.DarkGray
     End Sub
 
-    Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' z is the last row edited through a key handler, not the loop counter in refresh_txt.
         If z <= mTable.Count Then
             Dim values As Mesvalues = mTable(z)

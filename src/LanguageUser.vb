@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Public Class LanguageUser : Inherits FormBase
     ''' <summary>The tooltips that init gives the controls, one for the whole form.</summary>
     Private suggerimenti As New ToolTip
-    Private Sub Language_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LanguageUser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         init()
     End Sub
 

@@ -490,7 +490,7 @@ Public Class Listener
         addlog("PDA Disconnected!")
 
     End Sub
-    Private Sub TnLink_Connected(ByVal sendere As Object, ByVal e As ConnectedEventArgs) Handles TnLink.Connected
+    Private Sub TnLink_Connected(ByVal sender As Object, ByVal e As ConnectedEventArgs) Handles TnLink.Connected
         On Error GoTo Errore
         connect = True
         addlog("Device " & e.ClientIP & " connected!")

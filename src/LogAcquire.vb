@@ -18,7 +18,7 @@ Public Class LogAcquire
     ' **********************************************
     ' *              Form Load                     *
     ' **********************************************
-    Private Sub SaveToFile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LogAcquire_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'inizializzo classe per aggiornamento status
         IPDevList = New ReportDatasLog
@@ -48,7 +48,7 @@ Public Class LogAcquire
         Me.Invoke(_processClientConnesso, params)
     End Sub
 
-    Private Sub ProcessClientDisonnected(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ProcessClientDisconnected(ByVal sender As Object, ByVal e As EventArgs)
         Dim params() As Object
 
         ReDim params(1)
@@ -360,7 +360,7 @@ Public Class LogAcquire
 
                         If Not IPDevList.containItem(IP) Then
                             'creo e aggiungo l'item alla lista
-                            connection = New SocketStd(IP, PORT, New SocketConnessa(AddressOf ProcessClientConnected), New SocketDisconnessa(AddressOf ProcessClientDisonnected), New SocketErroreRicezione(AddressOf ProcessClientErrorReceived), New SocketDatiRicevuti(AddressOf ProcessClientDataArrival))
+                            connection = New SocketStd(IP, PORT, New SocketConnessa(AddressOf ProcessClientConnected), New SocketDisconnessa(AddressOf ProcessClientDisconnected), New SocketErroreRicezione(AddressOf ProcessClientErrorReceived), New SocketDatiRicevuti(AddressOf ProcessClientDataArrival))
                             ' The socket is registered before Connect, so the Connected and error
                             ' events and Disconnect_Click can find it. Close first resets it
                             ' before the first Connect.

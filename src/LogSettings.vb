@@ -84,8 +84,8 @@ Public Class LogSettings
 
 
             Dim reportIpAddress As String = TxtRemIp.Text
-            Dim reportpDDR As System.Net.IPAddress
-            If Not System.Net.IPAddress.TryParse(reportIpAddress, reportpDDR) Then
+            Dim reportAddress As System.Net.IPAddress
+            If Not System.Net.IPAddress.TryParse(reportIpAddress, reportAddress) Then
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Remote IP: the format is incorrect.")
                 Exit Sub
             End If

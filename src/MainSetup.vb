@@ -298,7 +298,7 @@ Public Class MainSetup
                 StartTagTxt.Text = ""
                 If StartTagModTxt.Text <> "" Then
                     If CheckEBCDIC.Checked Then
-                        StartTagTxt.Text = Utility.getStringFromEDBC(StartTagModTxt.Text)
+                        StartTagTxt.Text = Utility.getStringFromEBCDIC(StartTagModTxt.Text)
                     Else
                         ' For "065066", len is 2, giving "A" then "B".
                         Dim len As Integer = StartTagModTxt.Text.Length \ 3
@@ -345,7 +345,7 @@ Public Class MainSetup
                 EndTagTxt.Text = ""
                 If EndTagModTxt.Text <> "" Then
                     If CheckEBCDIC.Checked Then
-                        EndTagTxt.Text = Utility.getStringFromEDBC(EndTagModTxt.Text)
+                        EndTagTxt.Text = Utility.getStringFromEBCDIC(EndTagModTxt.Text)
                     Else
                         Dim len As Integer = EndTagModTxt.Text.Length \ 3
                         For i As Integer = 0 To len - 1

@@ -452,7 +452,7 @@ Public Class Remapping
 
     End Sub
 
-    Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         For i As Integer = 0 To table.Count - 1
             Dim sipanel As Remapvalues
             sipanel = CType(table(i), Remapvalues)
@@ -628,7 +628,7 @@ Public Class Remapping
         app.IcoOk.Visible = True
         app.WordFrom.BorderStyle = BorderStyle.None
         app.WordTo.BorderStyle = BorderStyle.None
-        ' The ok icon is hidden again after 1.5 seconds by Timer1_Tick_1.
+        ' The ok icon is hidden again after 1.5 seconds by Timer1_Tick.
         Timer1.Interval = 1500
         Timer1.Enabled = True
         ' Every accepted edit is written to the configuration at once.

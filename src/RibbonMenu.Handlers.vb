@@ -6,7 +6,7 @@ Partial Public Class RibbonMenu
 
     'vars
 
-    Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub RibbonMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Load the black profile 
         Dim colorTable As RibbonProfesionalRendererColorTableBlack = New RibbonProfesionalRendererColorTableBlack
         ' The cast requires the ribbon to use a RibbonProfessionalRenderer. It runs outside the
@@ -99,7 +99,7 @@ Partial Public Class RibbonMenu
             'Add Form To the Managed Array
             mForms.Add(mFormMainSetup)
 
-            mForms.Add(mFormGrammmar)
+            mForms.Add(mFormGrammar)
             mForms.Add(mFormNetwork)
             mForms.Add(mFormLanguage)
             mForms.Add(mFormLanguageUser)
@@ -134,8 +134,8 @@ Partial Public Class RibbonMenu
             mFormMainSetup.TopLevel = False
             Panel1.Controls.Add(mFormMainSetup)
             'Setup grammar system form
-            mFormGrammmar.TopLevel = False
-            Panel1.Controls.Add(mFormGrammmar)
+            mFormGrammar.TopLevel = False
+            Panel1.Controls.Add(mFormGrammar)
             'Setup network system form
             mFormNetwork.TopLevel = False
             Panel1.Controls.Add(mFormNetwork)
@@ -665,7 +665,7 @@ Partial Public Class RibbonMenu
             NetworkBut.Click, nordeRenBut.Click, UserBut.Click, TrainingBut.Click, RemappingBut.Click, RegexBut.Click, LicencesBut.Click, BNFBut.Click
         If Not mPrjOpened Then Exit Sub
         Dim forms As New Dictionary(Of Object, Form) From {
-            {MainBut, mFormMainSetup}, {GrammarBut, mFormGrammmar}, {NetworkBut, mFormNetwork}, {nordeRenBut, mFormLanguage},
+            {MainBut, mFormMainSetup}, {GrammarBut, mFormGrammar}, {NetworkBut, mFormNetwork}, {nordeRenBut, mFormLanguage},
             {UserBut, mFormLanguageUser}, {TrainingBut, mFormLanguageTrain}, {RemappingBut, mFormRemapping}, {RegexBut, mFormRegex},
             {LicencesBut, mFormLicence}, {BNFBut, mFormBNF}}
         forms(sender).Show()
@@ -717,7 +717,7 @@ Partial Public Class RibbonMenu
     Private Sub ScrollListBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ScrollListBut.Click
         mFormViewLog.ScrollList = Not mFormViewLog.ScrollList
         ScrollListBut.SmallImage = StatoImmagine(mFormViewLog.ScrollList)
-        mFormViewLog.chkScrool_Click(sender, e)
+        mFormViewLog.chkScroll_Click(sender, e)
     End Sub
 
     ''' <summary>Shows Server and Client lines decoded as 5250 (EBCDIC), reloading an open file (On line has none).</summary>

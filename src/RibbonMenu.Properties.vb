@@ -30,7 +30,7 @@ Partial Public Class RibbonMenu
 
     'type form on form
     Private mFormMainSetup As New MainSetup
-    Private mFormGrammmar As New Grammar
+    Private mFormGrammar As New Grammar
     Private mFormNetwork As New Network
     Private mFormLanguage As New Language
     Private mFormLanguageUser As New LanguageUser

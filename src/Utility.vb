@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Converts between character text and EBCDIC codes using the E2A table. Initialize must run first:
-''' until then every entry is Nothing, so the lookups find no match and getStringFromEDBC throws.
+''' until then every entry is Nothing, so the lookups find no match and getStringFromEBCDIC throws.
 ''' </summary>
 Public Class Utility
 
@@ -290,7 +290,7 @@ Public Class Utility
             For hexVal = 1 To 255
                 If E2A(hexVal) = hCode Then
                     strhexval = CStr(hexVal)
-                    ' Pads to three digits so getStringFromEDBC can read fixed-width groups. The
+                    ' Pads to three digits so getStringFromEBCDIC can read fixed-width groups. The
                     ' length-2 check below never sees a value padded here.
                     If Len(strhexval) = 1 Then strhexval = "00" + strhexval
                     If Len(strhexval) = 2 Then strhexval = "0" + strhexval
@@ -330,7 +330,7 @@ Public Class Utility
     ''' Reverses A2E_ini by reading the input as consecutive three-digit decimal indexes into E2A.
     ''' Example: "193" looks up "41", which is read as &amp;H41 = 65 and gives Chr(65).
     ''' </summary>
-    Public Shared Function getStringFromEDBC(ByVal EDstring As String) As String
+    Public Shared Function getStringFromEBCDIC(ByVal EDstring As String) As String
         Dim val As String = ""
         Dim res As String = ""
         Dim donevalues As Integer

@@ -135,7 +135,7 @@ Public Class ViewLog
         End Set
     End Property
 
-    Private Sub OpenLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ViewLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Try
             lstShadow.Visible = False
@@ -317,7 +317,7 @@ Public Class ViewLog
 
     End Sub
 
-    Public Sub chkScrool_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub chkScroll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim lineItem As New ListViewItem
         Try
             If ScrollList = False Then
@@ -632,7 +632,7 @@ Public Class ViewLog
 
             tmpValue1 &= tmpValue3
             If Check5250 = True And (tipo = "Server" Or tipo = "Client") Then
-                tmpValue2 &= getStringFromEDBC(tmpValue3)
+                tmpValue2 &= getStringFromEBCDIC(tmpValue3)
             Else
                 tmpValue2 &= Chr(tmpValue3)
             End If
@@ -674,7 +674,7 @@ Public Class ViewLog
                             tmpValue3 &= Chr(tmpValue4)
                         End If
                     Else
-                        tmpValue3 &= getStringFromEDBC(tmpValue4)
+                        tmpValue3 &= getStringFromEBCDIC(tmpValue4)
                     End If
                     tmpValue4 = ""
 
@@ -693,7 +693,7 @@ Public Class ViewLog
 
             tmpValue2 &= tmpValue4
             If Check5250 = True And (tipo = "Server" Or tipo = "Client") Then
-                tmpValue3 &= getStringFromEDBC(tmpValue4)
+                tmpValue3 &= getStringFromEBCDIC(tmpValue4)
             Else
                 tmpValue3 &= Chr(tmpValue4)
             End If
@@ -706,7 +706,7 @@ Public Class ViewLog
         Return tmpValue1
     End Function
 
-    Public Function getStringFromEDBC(ByVal carattere As String) As String
+    Public Function getStringFromEBCDIC(ByVal carattere As String) As String
         Dim car1 As Integer
         If carattere = "000" Then
             car1 = carattere

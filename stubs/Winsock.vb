@@ -92,11 +92,11 @@ Namespace Winsock_Orcas
         End Sub
 
         ''' <summary>Runs an event on the thread that made the component, waiting for it.</summary>
-        Private Sub Raise(ByVal raiseEvent1 As Action)
+        Private Sub Raise(ByVal raiseAction As Action)
             If mMarshal Is Nothing OrElse Not mMarshal.InvokeRequired Then
-                raiseEvent1()
+                raiseAction()
             ElseIf Not mMarshal.IsDisposed Then
-                mMarshal.Invoke(raiseEvent1)
+                mMarshal.Invoke(raiseAction)
             End If
         End Sub
 

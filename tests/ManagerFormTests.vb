@@ -70,7 +70,7 @@ Public Class ManagerFormTests
                    main.EndTagTxt.Text = "<" & vbTab
                    Assert.Equal("076005", main.EndTagModTxt.Text)
                End Sub)
-        Assert.Equal("<A", Utility.getStringFromEDBC("076193"))
+        Assert.Equal("<A", Utility.getStringFromEBCDIC("076193"))
         Assert.Equal("L" & Chr(5), Utility.A2E("<" & vbTab))
     End Sub
 
