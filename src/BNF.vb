@@ -76,7 +76,6 @@ Public Class BNF
         Dim IconEdit(files.Count) As PictureBox
         Dim IconDel(files.Count) As PictureBox
         Dim IconSaveAs(files.Count) As PictureBox
-        Dim gapLeft As Integer = 20
         Dim gapTop As Integer = 20
         Dim distance As Integer = 25
         Dim i As Integer = 0
@@ -287,10 +286,9 @@ Public Class BNF
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub Txt_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim field As New Bnfvalues
 
         'recupera il bnf
-        field = table(Integer.Parse(sender.tag))
+        Dim field As Bnfvalues = table(Integer.Parse(sender.tag))
 
         'Enter mouse con il file
         field.File.BackColor = Color.DimGray
@@ -329,10 +327,9 @@ Public Class BNF
         ' lookup.
         If sender.tag < table.Count Then
 
-            Dim field As New Bnfvalues
 
             'recupera il bnf
-            field = table(Integer.Parse(sender.tag))
+            Dim field As Bnfvalues = table(Integer.Parse(sender.tag))
 
             'Leave mouse con il file
             field.File.BackColor = Color.SlateGray
@@ -443,7 +440,6 @@ Public Class BNF
 
         BNF_MouseMove(sender, e)
         Dim tmpBnfValue As Bnfvalues
-        Dim lineCounter As Integer
         Dim streamReader As StreamReader
         Dim fileStream As FileStream
 
@@ -471,7 +467,6 @@ Public Class BNF
 
             RichTextBox1.Clear()
             TextCurFile.Text = tmpBnfValue.File.Text
-            lineCounter = 1
             oldpathBNF = tmpBnfValue.FilePath.Text
             Try
                 fileStream = New FileStream(tmpBnfValue.FilePath.Text, FileMode.Open, FileAccess.Read)
@@ -575,7 +570,6 @@ Public Class BNF
                         NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Information, NorderenMsgBox.Stile.OnlyOk, tmpPath + " successfully created.")
                     End If
                 ElseIf (msg = NorderenMsgBox.Risultato.No) Then
-                    Dim f As New SaveProject
                     SaveProject.SaveType = SaveProject.TipoSalvataggio.LcfFile
                     SaveProject.ShowDialog()
                     ' An empty OutDir means no target was chosen, so nothing is written.

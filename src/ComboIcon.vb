@@ -32,10 +32,8 @@ Public Class ComboIcon
         e.DrawBackground()
         e.DrawFocusRectangle()
         Dim item As ComboBoxIconItem = New ComboBoxIconItem
-        Dim imgSize As New Size
-        imgSize = _ImageList.ImageSize
-        Dim bounds As New Rectangle
-        bounds = e.Bounds
+        Dim imgSize As Size = _ImageList.ImageSize
+        Dim bounds As Rectangle = e.Bounds
         ' One brush for the item, released once it is drawn.
         Dim pennello As New SolidBrush(e.ForeColor)
 

@@ -110,9 +110,6 @@ Public Class Configurazione
         Dim Line As String
         Dim Nome As String = ""
         Dim Valore As String = ""
-        Dim Valore_bis As String = ""
-        Dim ciphered_line As String = ""
-        Dim cipher_code As String
 
         Dim r As System.IO.StreamReader = System.IO.File.OpenText(fileConfig)
             Try
@@ -148,7 +145,6 @@ Public Class Configurazione
                                 End If
                             End If
                             AggiungiItem(oCurrentGroup, Nome, Valore, type)
-                            If Nome = "CODEPAGE" Then cipher_code = Valore
                         End If
                     End If
                 End While

@@ -19,8 +19,7 @@ Public Class Grammar
         End Try
 
         Try
-            Dim r As New RootXML
-            r = SerializazionSupport.Deserialize()
+            Dim r As RootXML = SerializazionSupport.Deserialize()
             Dim k As Control
             For i As Integer = 0 To r.Grammar.Items.Count - 1
                 For Each k In Me.Controls

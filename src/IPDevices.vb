@@ -9,8 +9,6 @@ Imports ADODB
 ''' </summary>
 Public Class IPDevices
 
-    Private appPath As String   'Application Path
-    Private cnString As String   'ConnectionString
     Private cn As New ADODB.Connection
     Private cmd As ADODB.Command
     Private rs As New Recordset
@@ -435,8 +433,7 @@ Public Class IPDevices
 
     Private Sub Txt_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim values As New Mesvalues
-        values = mTable(Integer.Parse(sender.tag))
+        Dim values As Mesvalues = mTable(Integer.Parse(sender.tag))
 
         values.Name.BackColor = Color.DimGray
         values.Description.BackColor = Color.DimGray
@@ -478,8 +475,7 @@ Public Class IPDevices
     Private Sub Txt_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Skips a tag that no longer has a row in mTable.
         If sender.tag < mTable.Count Then
-            Dim values As New Mesvalues
-            values = mTable(Integer.Parse(sender.tag))
+            Dim values As Mesvalues = mTable(Integer.Parse(sender.tag))
 
             If values.IsChecked = False Then
                 values.Name.BackColor = Color.SlateGray
@@ -518,8 +514,7 @@ Public Class IPDevices
 
         IPDevice_MouseMove(sender, e)
 
-        Dim values As New Mesvalues
-        values = mTable(Integer.Parse(sender.tag))
+        Dim values As Mesvalues = mTable(Integer.Parse(sender.tag))
 
         If values.IsChecked = False Then
             values.Name.BackColor = Color.DarkKhaki
@@ -542,8 +537,7 @@ Public Class IPDevices
         If isSelected = True Then
 
             For x = 0 To mTable.Count - 1
-                Dim values As New Mesvalues
-                values = mTable(x)
+                Dim values As Mesvalues = mTable(x)
                 values.IsChecked = False
                 values.Name.BackColor = Color.SlateGray
                 values.Description.BackColor = Color.SlateGray
@@ -554,8 +548,7 @@ Public Class IPDevices
         ElseIf isSelected = False Then
 
             For x = 0 To mTable.Count - 1
-                Dim values As New Mesvalues
-                values = mTable(x)
+                Dim values As Mesvalues = mTable(x)
                 values.IsChecked = True
                 values.Name.BackColor = Color.DarkKhaki
                 values.Description.BackColor = Color.DarkKhaki
@@ -632,8 +625,7 @@ Public Class IPDevices
                 ' The row being edited is skipped, otherwise it would always match itself.
                 If Integer.Parse(sender.tag) <> i Then ' qui mi serve che sia diverso perchè nel ciclo si verifica anche il presente e non posso riscrivere un dato che mi serve modificare
 
-                    Dim app As New Mesvalues
-                    app = mTable(Integer.Parse(i))
+                    Dim app As Mesvalues = mTable(Integer.Parse(i))
 
                     ' Plain string equality, so addresses differing only by case or spaces count
                     ' as different.
@@ -691,8 +683,7 @@ Public Class IPDevices
 
                 If Integer.Parse(sender.tag) <> i Then ' qui mi serve che sia diverso perchè nel ciclo si verifica anche il presente e non posso riscrivere un dato che mi serve modificare
 
-                    Dim app As New Mesvalues
-                    app = mTable(Integer.Parse(i))
+                    Dim app As Mesvalues = mTable(Integer.Parse(i))
 
                     If app.Name.Text = values.Name.Text Then
                         NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "IP Address " & values.Name.Text & " already exists. Delete and retry")

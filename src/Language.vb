@@ -4,8 +4,7 @@ Public Class Language
     End Sub
     Public Overrides Sub init()
         Try
-            Dim root As New RootXML
-            root = SerializazionSupport.Deserialize()
+            Dim root As RootXML = SerializazionSupport.Deserialize()
             For ie = 0 To root.language.Items.Count - 1
                 For Each c As Control In Me.Controls
                     ' Left-column captions whose Text equals an item name get that item's tooltip.

@@ -6,8 +6,7 @@ Public Class LanguageTrain
 
     Public Overrides Sub init()
         Try
-            Dim Settings As New RootXML
-            Settings = SerializazionSupport.Deserialize
+            Dim Settings As RootXML = SerializazionSupport.Deserialize
             For i = 0 To Settings.language.Items.Count - 1
                 For Each ctrl As Control In Me.Controls
                     If Not String.IsNullOrEmpty(ctrl.Text) Then

@@ -11,8 +11,7 @@ Public Class LanguageVoip
     'Inizializza informazioni del form
     Public Overrides Sub init()
         Try
-            Dim strtemp As New RootXML
-            strtemp = SerializazionSupport.Deserialize()
+            Dim strtemp As RootXML = SerializazionSupport.Deserialize()
 
             ' Each item is matched twice: by Text, to hang its tooltip on the caption label, and
             ' by Tag, to fill the description label. With no items nothing changes.

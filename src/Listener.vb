@@ -10,7 +10,6 @@ Public Class Listener
     Dim rs As New ADODB.Recordset
     Dim cmd As ADODB.Command
     Dim CN As ADODB.Connection
-    Dim appPath As String
     Dim trainLogon As String
     Dim noTrain As String
     Dim endTrain As String
@@ -217,10 +216,8 @@ Public Class Listener
             Exit Sub
         End If
 
-        Dim flag As Boolean
 
         If SocketList.Items.Count = 200 Then SocketList.Items.Clear()
-        flag = False
 
         str = Hour(Now) & ":" & Minute(Now) & ":" & Second(Now) & " - " & str
         indexlog = indexlog + 1
@@ -348,7 +345,6 @@ Public Class Listener
                                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Information, NorderenMsgBox.Stile.OnlyOk, strLcfPath & " successfully created.")
                             End If
                         ElseIf risposta = NorderenMsgBox.Risultato.No Then
-                            Dim saveProjectFrm As New SaveProject()
                             SaveProject.SaveType = SaveProject.TipoSalvataggio.LcfFile
                             SaveProject.ShowDialog()
                             If SaveProject.OutDir = "" Then Exit Sub

@@ -82,7 +82,7 @@ Public Class LogAcquire
             StatusBox1.Items.Insert(0, "Remote IP " & sender.RemoteHost & " connected")
 
             'set variabile in download
-            Dim mv As New Mesvalues
+            Dim mv As Mesvalues
             ' Enumera le caratteristiche della tabella.
 
             For i As Integer = 0 To (RibbonMenu.FormIPDevLogAcq.Table.Count - 1)
@@ -127,7 +127,7 @@ Public Class LogAcquire
     Private Sub TcpLogCliFile_Reconnection(ByVal sender As Object, ByVal e As EventArgs)
 
         Try
-            Dim mv As New Mesvalues
+            Dim mv As Mesvalues
             ' Enumera le caratteristiche della tabella.
 
             For i As Integer = 0 To (RibbonMenu.FormIPDevLogAcq.Table.Count - 1)
@@ -331,11 +331,10 @@ Public Class LogAcquire
     Private Sub Download_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownloadBut.Click
         Dim idchek As Boolean = False
 
-        Dim count As Integer = 0
         'connessione alle porte stabilite dall'utente
         PORT = CType(LogSettings.RemotePort, Integer)
 
-        Dim mv As New Mesvalues
+        Dim mv As Mesvalues
         Dim connection As SocketStd
 
         ' Enumera le caratteristiche della tabella.

@@ -158,7 +158,7 @@ Public Class NewProject
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As CShItem) Handles ExpTree.ExpTreeNodeSelected
         Try
             dirPath = pathName
-            Dim myFolders As New ArrayList
+            Dim myFolders As ArrayList
             Dim myFiles As New ArrayList
 
             ' Under My Computer only the child folders and drives are listed, never files.

@@ -102,7 +102,7 @@ Public Class OpenProject
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As ExpTreeLib.CShItem) Handles ExpTree.ExpTreeNodeSelected
         Try
             directory = pathName
-            Dim al As New ArrayList 'uses ArrayList.AddRange to merge sorted subsets
+            Dim al As ArrayList 'uses ArrayList.AddRange to merge sorted subsets
             Dim filesAL As New ArrayList
             ' For My Computer only GetDirectories is called, so no files are listed there.
             If CSI.DisplayName.Equals(ExpTreeLib.CShItem.strMyComputer) Then

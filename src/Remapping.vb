@@ -76,9 +76,7 @@ Public Class Remapping
             IconSpecKey.Visible = False
             refresh_txt()
             ' Applies the Auto-enter rule to the loaded pairs while loadstate is still True.
-            Dim newsender As New Object
-            Dim ev As New EventArgs
-            CheckAutoenter_CheckedChanged(newsender, ev)
+            CheckAutoenter_CheckedChanged(New Object, New EventArgs)
 
         Catch ex As Exception
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Errors, NorderenMsgBox.Stile.OnlyOk, "Error initializing Remapping.")
@@ -87,8 +85,7 @@ Public Class Remapping
         loadstate = False
 
         Try
-            Dim rootxml As New RootXML
-            rootxml = SerializazionSupport.Deserialize
+            Dim rootxml As RootXML = SerializazionSupport.Deserialize
             ' Sets tooltips by matching a control's Text with the XML item name; controls with
             ' empty Text are skipped.
             For i As Integer = 0 To rootxml.remapping.Items.Count - 1
@@ -369,8 +366,7 @@ Public Class Remapping
     End Sub
 
     Private Sub Txt_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim stxt As New Remapvalues
-        stxt = CType(table(int32.Parse(sender.tag)), Remapvalues)
+        Dim stxt As Remapvalues = CType(table(int32.Parse(sender.tag)), Remapvalues)
         stxt.WordFrom.BackColor = Color.DimGray
         stxt.WordTo.BackColor = Color.DimGray
         stxt.IcoDel.Top = stxt.WordFrom.Top
@@ -409,8 +405,7 @@ Public Class Remapping
         ' Late-bound comparison of the string Tag with the row count; it skips rows no longer in
         ' table after a rebuild.
         If sender.tag < table.Count Then
-            Dim stxt As New Remapvalues
-            stxt = CType(table(int32.Parse(sender.tag)), Remapvalues)
+            Dim stxt As Remapvalues = CType(table(int32.Parse(sender.tag)), Remapvalues)
             stxt.WordFrom.BackColor = Color.SlateGray
             stxt.WordTo.BackColor = Color.SlateGray
         End If
@@ -419,8 +414,7 @@ Public Class Remapping
     Private Sub gradino_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
 
         For i As Integer = 0 To table.Count - 1
-            Dim stxt As New Remapvalues
-            stxt = CType(table(i), Remapvalues)
+            Dim stxt As Remapvalues = CType(table(i), Remapvalues)
             If stxt.WordFrom.Top = gradino.Top Then
                 stxt.WordFrom.BackColor = Color.DimGray
                 stxt.WordTo.BackColor = Color.DimGray
@@ -431,8 +425,7 @@ Public Class Remapping
     Private Sub gradino_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
 
         For i As Integer = 0 To table.Count - 1
-            Dim stxt As New Remapvalues
-            stxt = CType(table(i), Remapvalues)
+            Dim stxt As Remapvalues = CType(table(i), Remapvalues)
             If stxt.WordFrom.Top = gradino.Top Then
                 stxt.WordFrom.BackColor = Color.SlateGray
                 stxt.WordTo.BackColor = Color.SlateGray
@@ -467,10 +460,9 @@ Public Class Remapping
 
     Private Sub IconSpecKey_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Remapping_MouseMove(sender, e)
-        Dim sptx As New Remapvalues
         ' The dialog is prefilled with the current WordTo text. Only a non-empty result replaces
         ' it and is validated and saved.
-        sptx = CType(table(int32.Parse(sender.tag())), Remapvalues)
+        Dim sptx As Remapvalues = CType(table(int32.Parse(sender.tag())), Remapvalues)
         AddSpecialKey.ActSpecKeyTxt.Text = sptx.WordTo.Text
         AddSpecialKey.ShowDialog()
         If UtilityRemapping.SpecialKey <> "" Then
@@ -521,8 +513,7 @@ Public Class Remapping
 
     Private Sub TxtPar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         cambiaStatoProgetto(sender, e)
-        Dim primo As New Remapvalues
-        primo = CType(table(int32.Parse(sender.tag())), Remapvalues)
+        Dim primo As Remapvalues = CType(table(int32.Parse(sender.tag())), Remapvalues)
         primo.WordFrom.Text = sender.text
         primo.IcoWarn.Top = sender.top - 2
         ' Any key press shows the warning icon; CheckSaved reports rows whose warning is still
@@ -567,8 +558,7 @@ Public Class Remapping
         cambiaStatoProgetto(sender, e)
         ' Runs the token deletion before the text is copied.
         txtSetupWordTo_KeyDown(sender, e)
-        Dim primo As New Remapvalues
-        primo = CType(table(int32.Parse(sender.tag())), Remapvalues)
+        Dim primo As Remapvalues = CType(table(int32.Parse(sender.tag())), Remapvalues)
         primo.WordTo.Text = sender.text
         primo.IcoWarn.Top = sender.top - 2
         primo.IcoWarn.Visible = True
@@ -613,10 +603,9 @@ Public Class Remapping
                 End If
             End If
         Next
-        Dim ffsup As New Remapele
         ' The sender's Tag is the row index, whether the sender is a text box or the special-key
         ' icon, and the same index selects the item in remapitems.
-        ffsup = remapitems.Items(int32.Parse(sender.tag()))
+        Dim ffsup As Remapele = remapitems.Items(int32.Parse(sender.tag()))
         ffsup.WordFrom = app.WordFrom.Text
         ffsup.WordTo = app.wordto.Text
         Dim vl As String
@@ -708,8 +697,7 @@ Public Class Remapping
             ' Unchecking restores nothing.
             If CheckAutoenter.Checked Then
                 For i As Integer = 0 To table.Count - 1
-                    Dim ffrm As New Remapvalues
-                    ffrm = CType(table(i), Remapvalues)
+                    Dim ffrm As Remapvalues = CType(table(i), Remapvalues)
                     ffsup = remapitems.getItem(ffrm.WordFrom.Text)
 
                     ' The test looks for "ADDENTER" but the replacement removes only "(ADDENTER)",
@@ -737,8 +725,7 @@ Public Class Remapping
             ' The non-empty Tag excludes the form's template icons and the New icon.
             If ctrl.GetType Is GetType(PictureBox) And Not String.IsNullOrEmpty(ctrl.Tag) And ctrl.Visible Then
                 If CType(ctrl, PictureBox).Image Is iconWarning.Image Then
-                    Dim sptx As New Remapvalues
-                    sptx = CType(table(int32.Parse(ctrl.Tag)), Remapvalues)
+                    Dim sptx As Remapvalues = CType(table(int32.Parse(ctrl.Tag)), Remapvalues)
                     saved.Add(sptx.WordFrom.Text)
                 End If
             End If

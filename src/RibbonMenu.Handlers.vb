@@ -29,10 +29,6 @@ Partial Public Class RibbonMenu
             mConnVoCEip = My.Settings.ConnVoCEip.Replace("|DataDirectory|", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
             mConnVoCEdb = My.Settings.ConnVoCEdb.Replace("|DataDirectory|", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
             Dim lMessage As String = ""
-            Dim lFileInUse As Boolean = False
-            Dim lExceptionCopy As Boolean = False
-            Dim lExceptionDelete As Boolean = False
-            Dim lExceptionCreate As Boolean = False
             Dim mPathStartup As String = Application.StartupPath
             'Create the data' folder if it does not exist in User My Document
             Try

@@ -26,7 +26,6 @@ Partial Public Class RibbonMenu
     ''' </summary>
     Dim itemFold As New ArrayList
     Dim Rec As New ArrayList
-    Dim item As New RecentElement
 
     'type form on form
     Private mFormMainSetup As New MainSetup
@@ -43,7 +42,6 @@ Partial Public Class RibbonMenu
     Private mFormServer As New Server
     Private mFormServerRDP As New ServerRDP
     Private mFormServerHTTP As New ServerHTTP
-    Private mFormSerSettings As New SerSettings
     Private mFormViewLog As New ViewLog
     Private mFormLogAcquire As New LogAcquire
     ''' <summary>

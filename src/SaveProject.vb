@@ -131,7 +131,7 @@ Public Class SaveProject
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As CShItem) Handles ExpTree.ExpTreeNodeSelected
         Try
             directory = pathName
-            Dim dirs As New ArrayList
+            Dim dirs As ArrayList
             Dim files As New ArrayList
             ' Under My Computer only directories (drives) are listed, never files.
             If CSI.DisplayName.Equals(CShItem.strMyComputer) Then

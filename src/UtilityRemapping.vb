@@ -36,12 +36,10 @@ Public Class UtilityRemapping
 		Dim Check_Destination As String
 		Dim Check_Special As Boolean
 		Dim destination As String = ""
-		Dim rawKey As Boolean
 
 		' Only the first marker found, checked in this order, is removed from the text. Any later
 		' marker stays in and is parsed like a key name.
 		If txtSetupWordTo.Contains("(RAW)") Then
-			rawKey = True
 			txtSetupWordTo = txtSetupWordTo.Replace("(RAW)", "")
 		ElseIf txtSetupWordTo.Contains("(ADDENTER)") Then
 			NewLineSymbol = True

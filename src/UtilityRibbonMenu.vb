@@ -249,8 +249,6 @@ Public Class UtilityRibbonMenu
     ''' folder is the full path of the ini file. This path does not update the recent list.
     ''' </summary>
     Public Function OpenRecPrj(ByVal folder As String)
-        Dim exit_from As Boolean = False
-        Dim isOk As Boolean = False
         Dim isClose As Boolean = False
         If RibbonMenu.PrjOpened Then
             'Se prj già aperto => chidererlo
@@ -346,7 +344,6 @@ Public Class UtilityRibbonMenu
                 SaveProject.ShowDialog()
                 If SaveProject.OutDir = "" Then Return False
 
-                Dim fileInfo As String = ""
                 ' The new path is set before SavePrj so that the ini is written into the new
                 ' folder. mOldDirectory still points at the previous folder for the copy below.
                 ' If anything fails, the old path is put back below.
@@ -403,7 +400,6 @@ Public Class UtilityRibbonMenu
 
     Public Function ClosePrj() As Boolean
         Try
-            Dim notSavedInit As New ArrayList
             ' With no project open the function ends without a Return and yields False.
             If RibbonMenu.PrjOpened Then
                 EngineControlli.AssociaOggettoControlli("sistema")
@@ -422,21 +418,14 @@ Public Class UtilityRibbonMenu
                     Next
                 Next
 
-                Dim notSaved As New ArrayList
+                Dim notSavedAll As New ArrayList
                 ' Entries typed in these three forms but not yet confirmed there also make the
                 ' project unsaved, even when the stored values match.
-                notSaved = RibbonMenu.FormRemapping.CheckSaved()
-                Dim notSaved2 As New ArrayList
-                notSaved2 = RibbonMenu.FormRegex.CheckSaved()
-                Dim notSaved0 As New ArrayList
-                notSaved0 = RibbonMenu.FormLicence.CheckSaved()
-                Dim notSavedAll As New ArrayList
-                notSavedAll.AddRange(notSaved)
-                notSavedAll.AddRange(notSaved2)
-                notSavedAll.AddRange(notSaved0)
+                notSavedAll.AddRange(RibbonMenu.FormRemapping.CheckSaved())
+                notSavedAll.AddRange(RibbonMenu.FormRegex.CheckSaved())
+                notSavedAll.AddRange(RibbonMenu.FormLicence.CheckSaved())
                 If notSavedAll.Count <> 0 Then RibbonMenu.PrjSaved = False
 
-                Dim frmLog As New ViewLog
                 ' PrjSaved is only cleared in this method, so a project left untouched since open
                 ' or last save closes without asking.
                 If RibbonMenu.PrjSaved Then
@@ -451,7 +440,6 @@ Public Class UtilityRibbonMenu
                     Return True
                 End If
 
-                Dim pSlash As Integer = Directory.LastIndexOf("\")
                 Dim ris As NorderenMsgBox.Risultato
                 Dim campi As String = ""
                 For i As Integer = 0 To notSavedAll.Count - 1
@@ -622,18 +610,11 @@ Public Class UtilityRibbonMenu
     ''' saving is blocked until the user confirms them there.
     ''' </summary>
     Private Function WarningNotSaved() As Boolean
-        Dim notSaved As New ArrayList
-        notSaved = RibbonMenu.FormRemapping.CheckSaved()
-        Dim notSaved2 As New ArrayList
-        notSaved2 = RibbonMenu.FormRegex.CheckSaved()
-        Dim notSaved0 As New ArrayList
-        notSaved0 = RibbonMenu.FormLicence.CheckSaved()
         Dim notSavedAll As New ArrayList
-        notSavedAll.AddRange(notSaved)
-        notSavedAll.AddRange(notSaved2)
-        notSavedAll.AddRange(notSaved0)
+        notSavedAll.AddRange(RibbonMenu.FormRemapping.CheckSaved())
+        notSavedAll.AddRange(RibbonMenu.FormRegex.CheckSaved())
+        notSavedAll.AddRange(RibbonMenu.FormLicence.CheckSaved())
 
-        Dim ris As NorderenMsgBox.Risultato
         Dim campi As String = ""
         For i As Integer = 0 To notSavedAll.Count - 1
             If i = 0 Then
@@ -644,8 +625,8 @@ Public Class UtilityRibbonMenu
         Next
         campi = campi & "."
         If notSavedAll.Count <> 0 Then
-            ris = NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Question, NorderenMsgBox.Stile.OnlyOk,
-                                        "The following parameters have not been confirmed: " + vbCrLf + campi + vbCrLf + vbCrLf + "Please, confirm the change.")
+            NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Question, NorderenMsgBox.Stile.OnlyOk,
+                                  "The following parameters have not been confirmed: " + vbCrLf + campi + vbCrLf + vbCrLf + "Please, confirm the change.")
             Return False
         End If
         Return True

@@ -255,7 +255,6 @@ Public Class ViewLog
                         Dim n As Integer = InStr(1, frase, Chr(0) & Chr(0))
                         If n > 0 Then
                             Dim a As String = Left(frase, n)
-                            Dim b1 As String = ""
                             Dim b2 As String = ""
                             For j As Integer = 1 To Len(a)
                                 If Mid(a, j, 1) <> "" And Mid(a, j, 1) <> Chr(0) Then b2 = b2 & Mid(a, j, 1)
@@ -658,7 +657,6 @@ Public Class ViewLog
         Dim tmpValue3 As String = ""
         Dim tmpValue4 As String = ""
         For i = 1 To Len(stringa)
-            Dim item As New ListViewItem
             Char1 = Mid(stringa, i, 1)
             If Char1 = " " Then
                 If Len(tmpValue4) > 0 Then

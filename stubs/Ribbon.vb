@@ -519,7 +519,7 @@ Namespace Global.System.Windows.Forms
             Dim g As Graphics = e.Graphics
             Dim c As RibbonProfesionalRendererColorTable = Colors
             g.Clear(c.TabBack)
-            Using border As New Pen(c.Border), tabText As New SolidBrush(c.TabText), active As New SolidBrush(c.TabActiveBack),
+            Using border As New Pen(c.Border), active As New SolidBrush(c.TabActiveBack),
                   panelBack As New SolidBrush(c.PanelBack)
                 ' The orb
                 g.FillEllipse(active, OrbBounds)
