@@ -31,7 +31,7 @@ Public MustInherit Class DialogoPorta
 
     Private Sub Save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveBut.Click
         Dim porta As Integer
-        If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > 65535 Then
+        If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > System.Net.IPEndPoint.MaxPort Then
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Local Port: the format is incorrect.")
             Exit Sub
         End If

@@ -618,7 +618,7 @@ Public Class IPDevices
         End If
 
         ' Key code 13 is Enter; only then is the row checked and saved.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
 
             For i = 0 To mTable.Count - 1
 
@@ -677,7 +677,7 @@ Public Class IPDevices
 
         End If
 
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
 
             For i = 0 To mTable.Count - 1
 

@@ -135,10 +135,10 @@ Public Class LogAcquire
                 mv = CType(RibbonMenu.FormIPDevLogAcq.Table.Item(i), Mesvalues)
                 If mv.Name.Text = DirectCast(sender, Winsock_Orcas.Winsock).RemoteHost Then
                     If mv.Stato = Mesvalues.StatoTerminale.InDownload Then
-                        ' State 5 is what Download_Click treats as connected. Any other state with
+                        ' Any state but Connected, the one Download_Click checks, together with
                         ' InDownload triggers a new Connect, so a device that keeps failing is
                         ' retried on every error.
-                        If DirectCast(sender, Winsock_Orcas.Winsock).State <> 5 Then
+                        If DirectCast(sender, Winsock_Orcas.Winsock).State <> WinsockStates.Connected Then
                             ' Riconnessione con la causa disconnessione
                             DirectCast(sender, Winsock_Orcas.Winsock).Connect()
                             ' The status list is cleared only when it holds exactly 200 lines at
@@ -368,7 +368,7 @@ Public Class LogAcquire
                             connection.Connect()
                         Else
                             'se c'è la connessione, controllo se lo stato è connesso ho una connessione in corso e mando un messaggio di connessione già aperta
-                            If IPDevList.getItem(IP).State = 5 Then
+                            If IPDevList.getItem(IP).State = WinsockStates.Connected Then
                                 StatusBox1.Items.Insert(0, "Device " & IP & " is already connected.")
                             Else
                                 ' An existing socket that is not connected is reused, not
@@ -421,9 +421,9 @@ Public Class LogAcquire
                             ' InDisconnect and does not reconnect.
                             mv.Stato = Mesvalues.StatoTerminale.InDisconnect
 
-                            ' State 0 is treated as already closed, so no Close is issued. The row
+                            ' A Closed socket gets no Close call. The row
                             ' still stays InDisconnect until the socket's next event.
-                            If conn.State <> 0 Then
+                            If conn.State <> WinsockStates.Closed Then
                                 conn.Close()
                             Else
                                 StatusBox1.Items.Insert(0, "Device " & mv.Name.Text & " is already disconnected.")

@@ -71,13 +71,13 @@ Public Class LogSettings
         ' A port is a whole number from 1 to 65535.
         Dim porta As Integer
         Try
-            If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > 65535 Then
+            If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > System.Net.IPEndPoint.MaxPort Then
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Local Port: the format is incorrect.")
                 Exit Sub
             End If
 
 
-            If Not Integer.TryParse(TxtRemPort.Text, porta) OrElse porta < 1 OrElse porta > 65535 Then
+            If Not Integer.TryParse(TxtRemPort.Text, porta) OrElse porta < 1 OrElse porta > System.Net.IPEndPoint.MaxPort Then
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Remote Port: the format is incorrect.")
                 Exit Sub
             End If

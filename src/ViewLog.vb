@@ -252,12 +252,12 @@ Public Class ViewLog
                     item.SubItems.Add(dataTime.ToString)
                     i += 1
                     If ii >= 51 Then
-                        Dim n As Integer = InStr(1, frase, Chr(0) & Chr(0))
+                        Dim n As Integer = InStr(1, frase, vbNullChar & vbNullChar)
                         If n > 0 Then
                             Dim a As String = Left(frase, n)
                             Dim b2 As String = ""
                             For j As Integer = 1 To Len(a)
-                                If Mid(a, j, 1) <> "" And Mid(a, j, 1) <> Chr(0) Then b2 = b2 & Mid(a, j, 1)
+                                If Mid(a, j, 1) <> "" And Mid(a, j, 1) <> vbNullChar Then b2 = b2 & Mid(a, j, 1)
                             Next
                             If b2 <> "" Then b2 = b2 & "   " & Left(Right(frase, 8), 4)
                             frase = b2

@@ -11,7 +11,7 @@ Namespace ExpTreeLib
         Implements IComparable
 
         Public Shared ReadOnly strMyComputer As String = "My Computer"
-        Private Const DesktopName As String = "Desktop"
+        Friend Const DesktopName As String = "Desktop"
 
         Private ReadOnly mPath As String
         Private ReadOnly mDisplayName As String
@@ -238,7 +238,7 @@ Namespace ExpTreeLib
         End Property
 
         Public Sub RefreshTree(Optional ByVal rootItem As CShItem = Nothing)
-            If rootItem Is Nothing Then rootItem = CShItem.GetCShItem("Desktop")
+            If rootItem Is Nothing Then rootItem = CShItem.GetCShItem(CShItem.DesktopName)
             tv.Nodes.Clear()
             Dim root As TreeNode = MakeNode(rootItem)
             tv.Nodes.Add(root)
@@ -285,7 +285,7 @@ Namespace ExpTreeLib
         Public Function ExpandANode(ByVal path As String) As Boolean
             If tv.Nodes.Count = 0 Then RefreshTree()
             Dim root As TreeNode = tv.Nodes(0)
-            If path = "Desktop" Then
+            If path = CShItem.DesktopName Then
                 SelectNode(root)
                 Return True
             End If
@@ -318,7 +318,7 @@ Namespace ExpTreeLib
         End Function
 
         Public Function ExpandANode(ByVal item As CShItem) As Boolean
-            If item.DisplayName = CShItem.strMyComputer OrElse item.DisplayName = "Desktop" Then
+            If item.DisplayName = CShItem.strMyComputer OrElse item.DisplayName = CShItem.DesktopName Then
                 If tv.Nodes.Count = 0 Then RefreshTree()
                 Fill(tv.Nodes(0))
                 For Each n As TreeNode In tv.Nodes(0).Nodes
