@@ -65,7 +65,7 @@ Public Class BNF
             ' Files whose extension is .bnf, in any case, are listed.
             Dim ext As String = IO.Path.GetExtension(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex)).ToLower
             If (ext = ".bnf") Then
-                files.Add(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex).ToString)
+                files.Add(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex))
             End If
         Next fileIndex
 
@@ -415,7 +415,7 @@ Public Class BNF
             If (result = NorderenMsgBox.Risultato.Yes) Then
                 ' Only the .bnf is deleted. A companion .lcf made by Compile or New stays in the
                 ' folder.
-                File.Delete(tmpBnfValue.FilePath.Text.ToString)
+                File.Delete(tmpBnfValue.FilePath.Text)
                 table.Remove(Integer.Parse(sender.tag))
                 Me.Controls.Remove(pannello)
                 table.Clear()

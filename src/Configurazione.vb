@@ -25,7 +25,7 @@ Public Class Configurazione
     Private Shared mInstance As Configurazione
 	Public Property Items() As List(Of itemsFileIni)
 		Set(ByVal value As List(Of itemsFileIni))
-			mItems = DirectCast(value, List(Of itemsFileIni))
+			mItems = value
 		End Set
 		Get
 			Return mItems
@@ -34,7 +34,7 @@ Public Class Configurazione
 
     Public Property ItemsOrig() As List(Of itemsFileIni)
         Set(ByVal value As List(Of itemsFileIni))
-            mItemsOrig = DirectCast(value, List(Of itemsFileIni))
+            mItemsOrig = value
         End Set
         Get
             Return mItemsOrig
@@ -43,7 +43,7 @@ Public Class Configurazione
 
     Public Property NomeFile() As String
 		Set(ByVal value As String)
-            mNomeFile = DirectCast(value, String)
+            mNomeFile = value
 		End Set
 		Get
 			Return mNomeFile
@@ -52,7 +52,7 @@ Public Class Configurazione
 
 	Public Property InitialPath() As String
 		Set(ByVal value As String)
-            mInitialPath = DirectCast(value, String)
+            mInitialPath = value
 		End Set
 		Get
 			Return mInitialPath

@@ -230,7 +230,7 @@ Public Class LogAcquire
                 End If
 
                 If listFiles(indice).Contains(patern) And pat1 And pat2 Then
-                    filelog.Add(listFiles(indice).ToString)
+                    filelog.Add(listFiles(indice))
                 End If
 
             Next indice

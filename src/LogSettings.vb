@@ -99,7 +99,7 @@ Public Class LogSettings
             RemotePort = TxtRemPort.Text
             RemoteIP = TxtRemIp.Text
             ' Copies the address into the recent item so the serialization below stores it.
-            item.folder = RemoteIP.ToString
+            item.folder = RemoteIP
 
             If Not SerializazionSupport.Serialize(RibbonMenu.dscobj) Then Throw New IO.IOException(RibbonMenu.PathXML)
 

@@ -101,7 +101,7 @@ Public Class NewProject
         Dim codici As New List(Of String)(lantb.Keys.Cast(Of String))
         codici.Sort()
         For i = 0 To languages.Count - 1
-            MyCombo.Items.Add(New ComboBoxIconItem(languages.Item(i).ToString(), codici.IndexOf(languages.Item(i).Substring(0, 3))))
+            MyCombo.Items.Add(New ComboBoxIconItem(languages.Item(i), codici.IndexOf(languages.Item(i).Substring(0, 3))))
         Next
 
         Me.Controls.Add(MyCombo)

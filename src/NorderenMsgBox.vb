@@ -70,7 +70,7 @@ Public Class NorderenMsgBox
 
     Public Overloads Shared Function ShowDialog(ByVal tipoMsg As Tipo, ByVal stileMsg As Stile, ByVal text As String) As Risultato
         Using box As New NorderenMsgBox(tipoMsg, stileMsg, text)
-            CType(box, Form).ShowDialog()
+            box.ShowDialog()
             Return box.mRisultato
         End Using
     End Function

@@ -248,8 +248,8 @@ Public Class ViewLog
                 frase += fraseString
                 If Not Trim(frase) = "" Then
                     item.Text = i.ToString
-                    item.SubItems.Add(tipo.ToString)
-                    item.SubItems.Add(dataTime.ToString)
+                    item.SubItems.Add(tipo)
+                    item.SubItems.Add(dataTime)
                     i += 1
                     If ii >= 51 Then
                         Dim n As Integer = InStr(1, frase, vbNullChar & vbNullChar)
@@ -267,9 +267,9 @@ Public Class ViewLog
                         Dim frase5250 As String = cambia2(convtohex(frase))
                         item.SubItems.Add(visualizza5250(frase5250, item.SubItems.Item(1).Text))
                     Else
-                        item.SubItems.Add(frase.ToString)
+                        item.SubItems.Add(frase)
                     End If
-                    item.SubItems.Add(frase.ToString)
+                    item.SubItems.Add(frase)
                     lstViewLog.Items.Add(item)
                     listValue.Items.Add(frase)
 
@@ -795,16 +795,16 @@ Public Class ViewLog
                 ii = "Performance"
             End If
             itemLog.Text = countOnLine.ToString
-            itemLog.SubItems.Add(ii.ToString)
-            itemLog.SubItems.Add(dataTime.ToString)
+            itemLog.SubItems.Add(ii)
+            itemLog.SubItems.Add(dataTime)
             If (itemLog.SubItems.Item(1).Text = "Client" Or itemLog.SubItems.Item(1).Text = "Server") And Check5250 = True Then
                 Dim frase5250 As String = cambia2(convtohex(frase))
                 itemLog.SubItems.Add(visualizza5250(frase5250, itemLog.SubItems.Item(1).Text))
             Else
-                itemLog.SubItems.Add(frase.ToString)
+                itemLog.SubItems.Add(frase)
             End If
             ' The text as received, which Play sends, as for the lines of a log file.
-            itemLog.SubItems.Add(frase.ToString)
+            itemLog.SubItems.Add(frase)
             If ScrollList = True Then
                 lstViewLog.Items.Insert(0, itemLog)
                 listValue.Items.Insert(0, frase)
@@ -840,7 +840,7 @@ Public Class ViewLog
 
     Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
         If lstViewLog.SelectedItems.Count <> 0 Then
-            Clipboard.SetDataObject(lstViewLog.SelectedItems(0).SubItems(3).Text.ToString)
+            Clipboard.SetDataObject(lstViewLog.SelectedItems(0).SubItems(3).Text)
         End If
     End Sub
 
@@ -849,7 +849,7 @@ Public Class ViewLog
         If e.KeyCode = Keys.C Then
             If e.Modifiers = Keys.Control Then
                 If lstViewLog.SelectedItems.Count <> 0 Then
-                    Clipboard.SetDataObject(lstViewLog.SelectedItems(0).SubItems(3).Text.ToString)
+                    Clipboard.SetDataObject(lstViewLog.SelectedItems(0).SubItems(3).Text)
                 End If
             End If
         ElseIf e.KeyCode = Keys.Return Then
@@ -899,7 +899,7 @@ Public Class ViewLog
             bytes = CType(obj, Byte())
 
             If mTotalBytes Is Nothing Then
-                mTotalBytes = CType(obj, Byte())
+                mTotalBytes = bytes
             Else
                 Dim temp(bytes.Length + TotalBytes.Length - 1) As Byte
                 System.Buffer.BlockCopy(TotalBytes, 0, temp, 0, TotalBytes.Length)
