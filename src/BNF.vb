@@ -142,8 +142,7 @@ Public Class BNF
             IconComp(i).Top = gapTop + (distance * i)
             IconComp(i).Tag = i.ToString
             IconComp(i).Visible = False
-            Dim ToolTipIconComp As ToolTip = suggerimenti
-            ToolTipIconComp.SetToolTip(IconComp(i), "Compile")
+            suggerimenti.SetToolTip(IconComp(i), "Compile")
             AddHandler IconComp(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconComp(i).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler IconComp(i).Click, AddressOf iconComp_Click
@@ -161,8 +160,7 @@ Public Class BNF
             IconEdit(i).Top = gapTop + (distance * i)
             IconEdit(i).Tag = i.ToString
             IconEdit(i).Visible = False
-            Dim ToolTipIconEdit As ToolTip = suggerimenti
-            ToolTipIconEdit.SetToolTip(IconEdit(i), "Edit")
+            suggerimenti.SetToolTip(IconEdit(i), "Edit")
             AddHandler IconEdit(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconEdit(i).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler IconEdit(i).Click, AddressOf iconEdit_Click
@@ -180,8 +178,7 @@ Public Class BNF
             IconSaveAs(i).Top = gapTop + (distance * i)
             IconSaveAs(i).Tag = i.ToString
             IconSaveAs(i).Visible = False
-            Dim ToolTipIconSaveAs As ToolTip = suggerimenti
-            ToolTipIconSaveAs.SetToolTip(IconSaveAs(i), "Save As")
+            suggerimenti.SetToolTip(IconSaveAs(i), "Save As")
             AddHandler IconSaveAs(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconSaveAs(i).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler IconSaveAs(i).Click, AddressOf iconSaveAs_Click
@@ -199,8 +196,7 @@ Public Class BNF
             IconDel(i).Top = gapTop + (distance * i)
             IconDel(i).Tag = i.ToString
             IconDel(i).Visible = False
-            Dim ToolTipIconDel As ToolTip = suggerimenti
-            ToolTipIconDel.SetToolTip(IconDel(i), "Delete")
+            suggerimenti.SetToolTip(IconDel(i), "Delete")
             AddHandler IconDel(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler IconDel(i).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler IconDel(i).Click, AddressOf iconDel_Click
@@ -219,8 +215,7 @@ Public Class BNF
         IconOpen.Height = 20
         IconOpen.Width = 28
         IconOpen.BackColor = Color.Transparent
-        Dim ToolTipIconOpen As ToolTip = suggerimenti
-        ToolTipIconOpen.SetToolTip(IconOpen, "New")
+        suggerimenti.SetToolTip(IconOpen, "New")
         ' Adding the designer's IconOpen to the new panel moves it out of the panel that was just
         ' removed. Without this step it would disappear with the old list.
         pannello.Controls.Add(Me.IconOpen)
@@ -231,8 +226,7 @@ Public Class BNF
         IconRefresh.Height = 20
         IconRefresh.Width = 28
         IconRefresh.BackColor = Color.Transparent
-        Dim ToolTipIconRefresh As ToolTip = suggerimenti
-        ToolTipIconRefresh.SetToolTip(Me.IconRefresh, "Refresh")
+        suggerimenti.SetToolTip(Me.IconRefresh, "Refresh")
         pannello.Controls.Add(Me.IconRefresh)
         ' The designer's icons now stand in the new panel, so the old one is released with its rows.
         If vecchio IsNot Nothing Then vecchio.Dispose()

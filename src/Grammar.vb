@@ -27,8 +27,7 @@ Public Class Grammar
                     ' text, such as the text boxes, never get one.
                     If Not String.IsNullOrEmpty(k.Text) Then
                         If k.Text = r.Grammar.Items(i).name Then
-                            Dim myToolTip As ToolTip = suggerimenti
-                            myToolTip.SetToolTip(k, r.Grammar.Items(i).tooltip)
+                            suggerimenti.SetToolTip(k, r.Grammar.Items(i).tooltip)
                         End If
                     End If
                 Next

@@ -287,8 +287,7 @@ Public Class IPDevices
             icoCheck(z).Top = y + (i * z)
             icoCheck(z).Tag = z.ToString
             icoCheck(z).Visible = False
-            Dim ToolTip2 As ToolTip = suggerimenti
-            ToolTip2.SetToolTip(icoCheck(z), "Mark/Clear")
+            suggerimenti.SetToolTip(icoCheck(z), "Mark/Clear")
             AddHandler icoCheck(z).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler icoCheck(z).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler icoCheck(z).Click, AddressOf IconCheck_Click
@@ -307,8 +306,7 @@ Public Class IPDevices
             icoSelect(z).Top = y + (i * z)
             icoSelect(z).Tag = z.ToString
             icoSelect(z).Visible = False
-            Dim ToolTip4 As ToolTip = suggerimenti
-            ToolTip4.SetToolTip(icoSelect(z), "Select All/Deselect All")
+            suggerimenti.SetToolTip(icoSelect(z), "Select All/Deselect All")
             AddHandler icoSelect(z).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler icoSelect(z).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler icoSelect(z).Click, AddressOf IconSelect_Click
@@ -327,8 +325,7 @@ Public Class IPDevices
             icoDel(z).Top = y + (i * z)
             icoDel(z).Tag = z.ToString
             icoDel(z).Visible = False
-            Dim ToolTip3 As ToolTip = suggerimenti
-            ToolTip3.SetToolTip(icoDel(z), "Delete")
+            suggerimenti.SetToolTip(icoDel(z), "Delete")
             AddHandler icoDel(z).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler icoDel(z).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler icoDel(z).Click, AddressOf iconDel_Click
@@ -351,8 +348,7 @@ Public Class IPDevices
         IconOpen.Height = 20
         IconOpen.Width = 28
         IconOpen.BackColor = Color.Transparent
-        Dim ToolTipApriItems As ToolTip = suggerimenti
-        ToolTipApriItems.SetToolTip(IconOpen, "New")
+        suggerimenti.SetToolTip(IconOpen, "New")
         ' Adding IconOpen to the new panel moves it out of the removed one, so it survives each
         ' rebuild, and the removed one is released with its rows.
         pannello.Controls.Add(IconOpen)

@@ -13,8 +13,7 @@ Public Class LanguageTrain
                         ' Labels whose Text is an item name get that item's tooltip, and controls
                         ' whose Tag is the name get its description as their text.
                         If ctrl.Text = Settings.language.Items(i).name Then
-                            Dim infotip As ToolTip = suggerimenti
-                            infotip.SetToolTip(ctrl, Settings.language.Items(i).tooltip)
+                            suggerimenti.SetToolTip(ctrl, Settings.language.Items(i).tooltip)
                         End If
                     End If
                     If Not String.IsNullOrEmpty(ctrl.Tag) Then

@@ -20,8 +20,7 @@ Public Class LanguageUser : Inherits FormBase
                 For Each ctrl As Control In Me.Controls
                     If Not String.IsNullOrEmpty(ctrl.Text) Then
                         If ctrl.Text = RootXML.language.Items.Item(i).name Then
-                            Dim tp As ToolTip = suggerimenti
-                            tp.SetToolTip(ctrl, RootXML.language.Items.Item(i).tooltip)
+                            suggerimenti.SetToolTip(ctrl, RootXML.language.Items.Item(i).tooltip)
                         End If
                     End If
                     ' Controls with an empty or missing Tag are skipped, as Label1 with Tag "" is.

@@ -22,8 +22,7 @@ Public Class LanguageVoip
                     If Not String.IsNullOrEmpty(c.Text) Then
                         ' Aggiunge Tooltip al control
                         If c.Text = strtemp.language.Items(t).name Then
-                            Dim tooltip1 As ToolTip = suggerimenti
-                            tooltip1.SetToolTip(c, strtemp.language.Items(t).tooltip)
+                            suggerimenti.SetToolTip(c, strtemp.language.Items(t).tooltip)
                         End If
                     End If
                     ' Cerca i controlli Textbox per tag

@@ -54,8 +54,7 @@ Public Class MainSetup
                     If Not String.IsNullOrEmpty(ctl.Text) Then
                         If ctl.Text = obj.MainSetup.Items(i).name Then
                             ' One ToolTip serves every match, and every init.
-                            Dim tp As ToolTip = suggerimenti
-                            tp.SetToolTip(ctl, obj.MainSetup.Items(i).tooltip)
+                            suggerimenti.SetToolTip(ctl, obj.MainSetup.Items(i).tooltip)
                         End If
                     End If
                 Next

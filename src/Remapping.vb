@@ -250,8 +250,7 @@ Public Class Remapping
             spec(i).Top = ad + pa * i
             spec(i).Tag = i.ToString
             spec(i).Visible = False
-            Dim toolTipsk As System.Windows.Forms.ToolTip = suggerimenti
-            toolTipsk.SetToolTip(spec(i), "Insert Special Key")
+            suggerimenti.SetToolTip(spec(i), "Insert Special Key")
             AddHandler spec(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler spec(i).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler spec(i).Click, AddressOf IconSpecKey_Click
@@ -270,8 +269,7 @@ Public Class Remapping
             del(i).Top = ad + pa * i
             del(i).Tag = i.ToString
             del(i).Visible = False
-            Dim toolTip1 As System.Windows.Forms.ToolTip = suggerimenti
-            toolTip1.SetToolTip(del(i), "Delete")
+            suggerimenti.SetToolTip(del(i), "Delete")
             AddHandler del(i).MouseEnter, AddressOf Txt_MouseEnter
             AddHandler del(i).MouseLeave, AddressOf Txt_MouseLeave
             AddHandler del(i).Click, AddressOf iconDel_Click
@@ -290,8 +288,7 @@ Public Class Remapping
         IconOpen.Height = 20
         IconOpen.Width = 28
         IconOpen.BackColor = Color.Transparent
-        Dim toolTipop As System.Windows.Forms.ToolTip = suggerimenti
-        toolTipop.SetToolTip(IconOpen, "New")
+        suggerimenti.SetToolTip(IconOpen, "New")
         pannello.Controls.Add(IconOpen)
         ' The New icon now stands in the new panel, so the old one is released with its rows.
         If vecchio IsNot Nothing Then vecchio.Dispose()
