@@ -29,9 +29,14 @@ Public MustInherit Class DialogoPorta
     ''' <summary>Keeps the settings of a valid port.</summary>
     Protected MustOverride Sub Salva(ByVal porta As Integer)
 
+    ''' <summary>Whether the text is a port, a whole number from 1 to 65535, and which.</summary>
+    Friend Shared Function PortaValida(ByVal testo As String, ByRef porta As Integer) As Boolean
+        Return Integer.TryParse(testo, porta) AndAlso porta >= 1 AndAlso porta <= System.Net.IPEndPoint.MaxPort
+    End Function
+
     Private Sub Save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveBut.Click
         Dim porta As Integer
-        If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > System.Net.IPEndPoint.MaxPort Then
+        If Not PortaValida(TxtLocPort.Text, porta) Then
             NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Local Port: the format is incorrect.")
             Exit Sub
         End If

@@ -68,16 +68,15 @@ Public Class LogSettings
     End Sub
 
     Private Sub Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveBut.Click
-        ' A port is a whole number from 1 to 65535.
         Dim porta As Integer
         Try
-            If Not Integer.TryParse(TxtLocPort.Text, porta) OrElse porta < 1 OrElse porta > System.Net.IPEndPoint.MaxPort Then
+            If Not DialogoPorta.PortaValida(TxtLocPort.Text, porta) Then
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Local Port: the format is incorrect.")
                 Exit Sub
             End If
 
 
-            If Not Integer.TryParse(TxtRemPort.Text, porta) OrElse porta < 1 OrElse porta > System.Net.IPEndPoint.MaxPort Then
+            If Not DialogoPorta.PortaValida(TxtRemPort.Text, porta) Then
                 NorderenMsgBox.ShowDialog(NorderenMsgBox.Tipo.Warning, NorderenMsgBox.Stile.OnlyOk, "Remote Port: the format is incorrect.")
                 Exit Sub
             End If
