@@ -61,13 +61,14 @@ Public Class BNF
     Private Sub refresh_txt()
         'inizializzazione array di files
         files = New ArrayList()
-        For fileIndex As Integer = 0 To Directory.GetFiles(UtilityRibbonMenu.Directory).Length - 1
+        ' The folder is listed once.
+        For Each percorso As String In Directory.GetFiles(UtilityRibbonMenu.Directory)
             ' Files whose extension is .bnf, in any case, are listed.
-            Dim ext As String = IO.Path.GetExtension(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex)).ToLower
+            Dim ext As String = IO.Path.GetExtension(percorso).ToLower
             If (ext = ".bnf") Then
-                files.Add(Directory.GetFiles(UtilityRibbonMenu.Directory)(fileIndex))
+                files.Add(percorso)
             End If
-        Next fileIndex
+        Next
 
         'Inizializzazione array di controlli
         Dim Txt(files.Count) As Label

@@ -827,9 +827,10 @@ Partial Public Class RibbonMenu
     End Function
 
     Private Sub IServerBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles IServerBut.Click
-        ServerAttivo().setINI(Configurazione.Instance)
-        ServerAttivo().Show()
-        ServerAttivo().BringToFront()
+        Dim attivo As Server = ServerAttivo()
+        attivo.setINI(Configurazione.Instance)
+        attivo.Show()
+        attivo.BringToFront()
     End Sub
 
     Private Sub IStartBut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles IStartBut.Click

@@ -357,9 +357,8 @@ Public Class UtilityRibbonMenu
                     ' so the one just written is not replaced. File.Copy does not overwrite, so a
                     ' file of the same name already in the target raises an error that the Catch
                     ' reports.
-                    For i As Integer = 0 To System.IO.Directory.GetFiles(mOldDirectory).Length - 1
-                        Dim file As String = System.IO.Directory.GetFiles(mOldDirectory)(i)
-                        file = System.IO.Path.GetFileName(file)
+                    For Each percorso As String In System.IO.Directory.GetFiles(mOldDirectory)
+                        Dim file As String = System.IO.Path.GetFileName(percorso)
                         Dim ext As String = System.IO.Path.GetExtension(file)
                         If ext <> ".ini" Then
                             System.IO.File.Copy(System.IO.Path.Combine(mOldDirectory, file), System.IO.Path.Combine(Directory, file))
